@@ -1,0 +1,98 @@
+Public Class FormProductDetalis
+    Public nowPos As Integer = 0
+    Private Sub PictureBoxRemote_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.Close()
+    End Sub
+
+    Private Sub DataGridViewSQLResult_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+        ' 下一个
+        nowPos = nowPos + 1
+        showxxx()
+
+    End Sub
+    ''' <summary>
+    ''' Shows the grid row at nowPos. DataGrid.Item takes the row first, then the column.
+    ''' </summary>
+    Public Sub showxxx()
+        Dim dp As Integer = nowPos
+        Dim ttb As Bitmap
+        Dim theArray() As Byte
+
+        Try
+            ' Columns 3, 1, 2, 6 and 5 fill name, barcode, item code, stock and price. If one read
+            ' fails, the rest are skipped and those labels keep their earlier text.
+            LabelP1.Text = Me.DataGridViewSQLResult.Item(dp, 3)
+            LabelP2.Text = Me.DataGridViewSQLResult.Item(dp, 1)
+            LabelP3.Text = Me.DataGridViewSQLResult.Item(dp, 2)
+            LabelP4.Text = Me.DataGridViewSQLResult.Item(dp, 6)
+            LabelP5.Text = FormatNumber_SaleDiamelBits(Me.DataGridViewSQLResult.Item(dp, 5))
+        Catch ex As Exception
+
+        End Try
+
+        ' Column 7 holds the photo as image bytes. On DBNull the previous photo stays shown.
+        If Me.DataGridViewSQLResult.Item(dp, 7) IsNot DBNull.Value Then
+
+            theArray = DataGridViewSQLResult.Item(dp, 7)
+            Dim ms As New System.IO.MemoryStream(theArray)
+            ttb = New Bitmap(ms)
+            PictureBoxRemote.Image = ttb
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' KeyPreview lets the form see keys before the focused control. Left and Right step like the
+    ''' buttons.
+    ''' </summary>
+    Private Sub FormProductDetalis_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.Up Then
+            ' 上箭头
+
+        End If
+        If e.KeyCode = Keys.Down Then
+            ' 下箭头
+
+        End If
+        If e.KeyCode = Keys.Left Then
+
+            ' 靠左
+
+            nowPos = nowPos - 1
+            showxxx()
+
+        End If
+        If e.KeyCode = Keys.Right Then
+
+            ' 靠右
+            nowPos = nowPos + 1
+            showxxx()
+        End If
+
+        If e.KeyCode = Keys.Enter Then
+        End If
+    End Sub
+
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+        Me.Close()
+    End Sub
+
+    Private Sub ButtonPre_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPre.Click
+        nowPos = nowPos - 1
+        showxxx()
+
+    End Sub
+
+    Private Sub ButtonNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNext.Click
+        nowPos = nowPos + 1
+        showxxx()
+    End Sub
+End Class

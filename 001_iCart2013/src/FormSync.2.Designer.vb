@@ -1,0 +1,52 @@
+Partial Class FormSync
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem15 As System.Windows.Forms.MenuItem
+    Friend WithEvents TabPageConStr As System.Windows.Forms.TabPage
+    Friend WithEvents ComboBoxDBname As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBoxServerName As System.Windows.Forms.TextBox
+    Friend WithEvents ComboBoxDefaultConnecting As System.Windows.Forms.ComboBox
+    Friend WithEvents ButtonSaveStr As System.Windows.Forms.Button
+    Friend WithEvents LabelLoadDBname As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents ButtonLoadDNname As System.Windows.Forms.Button
+    Friend WithEvents TabPageData As System.Windows.Forms.TabPage
+    Friend WithEvents ProgressBarLoadProducts As System.Windows.Forms.ProgressBar
+    Friend WithEvents ComboBoxTbName As System.Windows.Forms.ComboBox
+    Friend WithEvents DataGridViewSQLResult As System.Windows.Forms.DataGrid
+    Friend WithEvents PictureBoxRemote As System.Windows.Forms.PictureBox
+    Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
+    Friend WithEvents ButtonTest As System.Windows.Forms.Button
+    Friend WithEvents TimerInit As System.Windows.Forms.Timer
+    Friend WithEvents TextBoxFind As System.Windows.Forms.TextBox
+    Friend WithEvents MenuItemConStr As System.Windows.Forms.MenuItem
+    Friend WithEvents ButtonFind As System.Windows.Forms.Button
+    Friend WithEvents TimerRefresh As System.Windows.Forms.Timer
+    Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
+    Friend WithEvents MenuItem14 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem16 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Set_Panel001 As System.Windows.Forms.Panel
+    Friend WithEvents Set_Label10 As System.Windows.Forms.Label
+    Friend WithEvents Set_Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Set_ButtonConStr1 As System.Windows.Forms.Button
+    Friend WithEvents Set_TextBoxConStr1 As System.Windows.Forms.TextBox
+    Friend WithEvents Set_ConStr_ButtonOK1 As System.Windows.Forms.Button
+    Friend WithEvents Set_DefaultOrderTypeComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Set_ButtonSave As System.Windows.Forms.Button
+    Friend WithEvents Set_Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Set_ButtonConStr4 As System.Windows.Forms.Button
+    Friend WithEvents Set_TextBoxConStr4 As System.Windows.Forms.TextBox
+    Friend WithEvents Set_ConStr_ButtonOK4 As System.Windows.Forms.Button
+    Friend WithEvents Set_Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Set_ButtonConStr3 As System.Windows.Forms.Button
+End Class
