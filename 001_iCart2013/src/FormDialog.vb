@@ -1,0 +1,3 @@
+Public Class FormDialog
+
+End Class
