@@ -125,7 +125,8 @@ Public Class FormCart
         End Try
 
         '=======================================================
-
+        '上传后rowCount是上传的笔数,重新读取购物车
+        LoadOrderDetails()
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -163,7 +164,7 @@ Public Class FormCart
             DefaultOrderType1 = "Orders"
         End If
         If Not DefaultOrderType = DefaultOrderType1 Then
-            SetSettings(DefaultOrderType, DefaultOrderType1)
+            SetSettings("DefaultOrderType", DefaultOrderType1)
         End If
         DefaultOrderType = DefaultOrderType1
 
@@ -561,6 +562,7 @@ Public Class FormCart
     Private Sub LinkLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel1.Click
         If FormRemoteSelectEmploye.ShowDialog() = Windows.Forms.DialogResult.Yes Then
             LinkLabel1.Text = FormRemoteSelectEmploye.ComboBox1.Text
+            EmployeeID = FormRemoteSelectEmploye.ComboBox1.SelectedValue
         End If
 
     End Sub
@@ -614,6 +616,15 @@ Public Class FormCart
 
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         Me.Close()
+    End Sub
+
+    Private OrderDetailsBindingSource As New BindingSource
+
+    Private Sub DataGridOrderDetails_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridOrderDetails.Click
+        ' The line's dialogs edit the grid's updatable result set, so a change is in OrderDetails.
+        OrderDetailsBindingSource.DataSource = DataGridOrderDetails.DataSource
+        OrderDetailsBindingSource.Position = DataGridOrderDetails.CurrentRowIndex
+        OrderDetails1SummaryViewDialog.Instance(OrderDetailsBindingSource).ShowDialog()
     End Sub
 
 

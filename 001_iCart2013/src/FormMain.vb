@@ -47,7 +47,6 @@ Public Class FormMain
             If ConSetting.State = ConnectionState.Open Then
                 ConSetting.Close()
             End If
-            Application.Exit()
         Else
             e.Cancel = True
         End If

@@ -58,10 +58,10 @@ Partial Public Class FormSync
 
 
     Private Sub DataGridViewSQLResult_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridViewSQLResult.DoubleClick
-        FormProductDetalis.ShowDialog()
         FormProductDetalis.DataGridViewSQLResult.DataSource = DataGridViewSQLResult.DataSource
         FormProductDetalis.nowPos = DataGridViewSQLResult.CurrentRowIndex
         FormProductDetalis.showxxx()
+        FormProductDetalis.ShowDialog()
     End Sub
 
 

@@ -441,6 +441,7 @@ Partial Class FormSync
         Me.DataGridViewSQLResult.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
         Me.DataGridViewSQLResult.Location = New System.Drawing.Point(0, 29)
         Me.DataGridViewSQLResult.Name = "DataGridViewSQLResult"
+        Me.DataGridViewSQLResult.ReadOnly = True
         Me.DataGridViewSQLResult.Size = New System.Drawing.Size(232, 188)
         Me.DataGridViewSQLResult.TabIndex = 0
         '

@@ -96,7 +96,7 @@ Partial Class FormTest
         Me.DataGridProducts.Location = New System.Drawing.Point(3, 78)
         Me.DataGridProducts.Name = "DataGridProducts"
         Me.DataGridProducts.Size = New System.Drawing.Size(234, 162)
-        Me.DataGridProducts.TabIndex = 0
+        Me.DataGridProducts.TabIndex = 2
         '
         'ButtonFind
         '

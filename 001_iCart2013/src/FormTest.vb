@@ -47,6 +47,7 @@ Public Class FormTest
         If CheckBoxFindRemote.Checked Then
             ' The remote query names the key ProductID, while the local queries use PID.
             DataGridProducts.DataSource = loadTable(sqltext.Replace("PID", "ProductID"), False)
+            rowCount = If(CType(DataGridProducts.DataSource, DataTable)?.Rows.Count, 0)
         ElseIf CheckBox1.Checked Then
             Dim sqltext2 As New Text.StringBuilder
             sqltext2.Append(sqltext.Replace("BarCode as 条码, UserCode as 编号, ProductName as 商品,  UnitPrice as 价格, UnitsInStock as 库存", "ProductName"))
@@ -63,7 +64,7 @@ Public Class FormTest
             End If
             Dim RS As SqlCeResultSet = cmd.ExecuteResultSet(ResultSetOptions.Scrollable)
             DataGridProducts.DataSource = RS.ResultSetView
-            ' Only this branch sets rowCount here; the status line below reads it.
+            ' This branch and the remote one set rowCount here; the status line below reads it.
             rowCount = RS.ResultSetView.Count
         ElseIf TextBoxFind.TextLength = 0 Then
             DataGridProducts.DataSource = loadTableLocal2(sqltext, True, False)
@@ -137,7 +138,7 @@ Public Class FormTest
                             FormTestDetalles.PictureBox1.Visible = False
                         End If
                     Catch exx As Exception
-
+                        FormTestDetalles.PictureBox1.Visible = False
                     End Try
                 End Try
 

@@ -60,6 +60,7 @@ Module ModuleMain
             Dim SqlCmd As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand
             Try
                 '利用SQL连接字符串连接到数据库
+                If ConPublic Is Nothing Then ConPublic = New System.Data.SqlClient.SqlConnection(CusConnStr)
                 If ConPublic.State = ConnectionState.Open Then
                     ConPublic.Close()
                 End If
@@ -117,6 +118,7 @@ Module ModuleMain
             Application.DoEvents()
             Try
                 '利用SQL连接字符串连接到数据库
+                If ConPublic Is Nothing Then ConPublic = New System.Data.SqlClient.SqlConnection(CusConnStr)
                 If ConPublic.State = ConnectionState.Open Then
                     ConPublic.Close()
                 End If

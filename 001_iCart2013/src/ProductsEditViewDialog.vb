@@ -17,6 +17,14 @@ ByVal bindingSource As BindingSource) As ProductsEditViewDialog
             'Set the data source on the form.
             defaultInstance.ProductsBindingSource.DataSource = bindingSource
 
+            ' Mono's binding, unlike .NET's, does not parse an empty box into DBNull, and closing
+            ' the form validates every box: an empty ID (every local product has none) kept it open.
+            For Each c As Control In defaultInstance.Controls
+                For Each b As Binding In c.DataBindings
+                    AddHandler b.Parse, AddressOf EmptyToNull
+                Next
+            Next
+
         End If
 
         'Bring focus to the PID text box.
@@ -34,6 +42,10 @@ ByVal bindingSource As BindingSource) As ProductsEditViewDialog
         Return defaultInstance
 
     End Function
+
+    Private Shared Sub EmptyToNull(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        If "".Equals(e.Value) Then e.Value = DBNull.Value
+    End Sub
 
     Private Sub ProductsEditViewDialog_Closing( _
     ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
