@@ -125,11 +125,9 @@ Public Class FormMain
         ' still hold their defaults while the menu is already usable.
         Dim threadloadPLocal As System.Threading.Thread = New Threading.Thread(New ThreadStart(AddressOf loadPLocal))
         threadloadPLocal.Start()
-        ' Reset to 0 before the test thread starts so the timer keeps polling until that thread
-        ' reports 1 (online) or 2 (offline).
+        ' Reset to 0 before the test thread starts (from loadPLocal, once the saved connection is
+        ' read) so the timer keeps polling until that thread reports 1 (online) or 2 (offline).
         RemoteOnline = 0
-        Dim threadTestRemText As System.Threading.Thread = New Threading.Thread(New ThreadStart(AddressOf TestRemoteInit))
-        threadTestRemText.Start()
         TimerRemoteStatus.Enabled = True
 
 
@@ -245,6 +243,8 @@ Public Class FormMain
         Catch ex As Exception
 
         End Try
+        Dim threadTestRemText As System.Threading.Thread = New Threading.Thread(New ThreadStart(AddressOf TestRemoteInit))
+        threadTestRemText.Start()
 
 
         ' Runs even when reading settings failed part way, using whatever InitDBlocal held at that

@@ -43,7 +43,14 @@ Public Class SendTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Global.iCart2013.My.MyProject.Forms.FormCart.Close()
+        ' Mono's X11 focus is one for all threads: a window of this test's thread left alive would
+        ' hang the next test that focuses a control on another thread.
+        With Global.iCart2013.My.MyProject.Forms
+            .FormCart = Nothing
+            .FormRemoteSelectEmploye = Nothing
+            .FormRemoteSelectCustomer = Nothing
+            .FormSync = Nothing
+        End With
         ConPublic = Nothing
         CusConnStr = ""
         CusConnectionString1 = ""
@@ -89,23 +96,29 @@ Public Class SendTests
     End Sub
 
     ''' <summary>
-    ''' Answers each dialog once as a user: the employee and customer dialogs by the given steps (run
-    ''' from the dialog's own loop: a message box they open needs the timer free), a message box (its
-    ''' text kept in messages) by the first of the given buttons it has.
+    ''' Answers each dialog once, the top one first, as a user: the employee and customer dialogs by
+    ''' the given steps (run from the dialog's own loop: a message box they open needs the timer free),
+    ''' a message box (its text kept in messages) by the first of the given buttons it has, FormSync
+    ''' by closing it once its upload said 完成.
     ''' </summary>
     Private Function Answer(ByVal employee As Action(Of FormRemoteSelectEmploye), ByVal customer As Action(Of FormRemoteSelectCustomer), ByVal ParamArray buttons As String()) As DialogAnswerer
         Dim done As New HashSet(Of Form)
         Return New DialogAnswerer(Function(f)
                                       done.RemoveWhere(Function(x) Not x.Visible)
-                                      If Not done.Add(f) Then Return False
+                                      If f IsNot Application.OpenForms.Cast(Of Form)().Last(Function(x) x.Visible AndAlso x.Modal) OrElse Not done.Add(f) Then Return False
                                       If TypeOf f Is FormRemoteSelectEmploye Then
                                           f.BeginInvoke(employee, f)
                                       ElseIf TypeOf f Is FormRemoteSelectCustomer Then
                                           f.BeginInvoke(customer, f)
                                       Else
                                           Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                          messages.Add(If(text Is Nothing, DialogAnswerer.TextOf(f), CStr(text.GetValue(f))))
-                                          Return buttons.Any(Function(b) DialogAnswerer.Click(f, b))
+                                          If text IsNot Nothing Then
+                                              messages.Add(CStr(text.GetValue(f)))
+                                              Return buttons.Any(Function(b) DialogAnswerer.Click(f, b))
+                                          End If
+                                          done.Remove(f)
+                                          If messages.LastOrDefault() <> "完成" Then Return False
+                                          f.Close()
                                       End If
                                       Return True
                                   End Function)
@@ -168,6 +181,19 @@ Public Class SendTests
         Assert.Equal({"2 1 2 2.5", "2 2 1 4", "2 3 3 10"}, ServerRows("SELECT OrderID, ProductID, Quantity, UnitPrice FROM [Purchase Details] ORDER BY ID"))
         Assert.Equal({done & vbCrLf & vbCrLf & "单据编号: 2", "清空购物车吗?"}, messages)
         Assert.Equal("3", LocalLines())
+    End Sub
+
+    <Fact>
+    Public Sub Send_UploadsUnsentProductChangesFirstThenStillSendsEveryCartLine()
+        SQL_quiryLocalSave("INSERT INTO Products (PID, BarCode, UserCode, ProductName, PricePurchase, UnitPrice, UnitsInStock) VALUES (9, N'6909009', N'I09', N'Salt', 0.5, 1, 4);INSERT INTO ProductsModify (PID, TYPE) VALUES (9, 1)")
+        Dim cart As FormCart = OpenCart()
+        cart.MenuItemPucharse.PerformClick()
+        Using Answer(AddressOf Ok, Nothing, "OK", "No")
+            cart.ButtonSent.PerformClick()
+        End Using
+        Assert.Equal({"请先发送新添/修改的数据", "完成"}, messages.Take(2))
+        Assert.Equal({"Salt"}, ServerRows("SELECT ProductName FROM Products"))
+        Assert.Equal({"1 1 2 2.5", "1 2 1 4", "1 3 3 10"}, ServerRows("SELECT OrderID, ProductID, Quantity, UnitPrice FROM [Purchase Details] ORDER BY ID"))
     End Sub
 
     <Fact>

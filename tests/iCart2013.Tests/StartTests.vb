@@ -77,12 +77,46 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub Start_WithTheSavedServerRunningShowsOnline()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "tds-" & Guid.NewGuid().ToString("N"))
+        Dim server As New TdsServer(0, folder)
+        Dim port As Integer = server.Start()
+        Try
+            StartForm()
+            SetSettings("CusConnectionString", "127.0.0.1," & port & ",ds_shop")
+            form.Dispose()
+            ConPublic = Nothing
+            Dim again As New FormMain
+            again.Show()
+            Assert.True(WaitUntil(Function() again.StatusBar1.Text.StartsWith("远程在线")), again.StatusBar1.Text)
+            Assert.Contains("," & port & ";Initial Catalog=ds_shop;", CusConnStr)
+            again.Dispose()
+        Finally
+            ConPublic = Nothing
+            CusConnStr = ""
+            server.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs on a thread of its own: the Yes answer calls Application.Exit, which under Mono ends
+    ''' the next message loop of its thread.
+    ''' </summary>
+    <Fact>
     Public Sub Start_WithoutLocalDatabaseSaysSo()
         File.Delete(Path.Combine(dir, "ds_shop.sdf"))
-        Using answer As New DialogAnswerer("是")
-            form.Show()
-            Assert.StartsWith("iCart2013" & vbLf & "本地数据库文件不存在！！", answer.Seen.First())
-        End Using
+        Dim seen As String = ""
+        Dim t As New Threading.Thread(
+            Sub()
+                Using answer As New DialogAnswerer("是"), f As New FormMain
+                    f.Show()
+                    seen = answer.Seen.First()
+                End Using
+            End Sub)
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.Start()
+        t.Join()
+        Assert.Equal("iCart2013" & vbLf & "本地数据库文件不存在！！", seen)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
