@@ -21,6 +21,8 @@ Public Class StartTests
         End Using
         CusConnectionString1 = ""
         localPtable2 = Nothing
+        InitDBlocal = True
+        LoadingLocalDate = False
     End Sub
 
     Private Sub StartForm()
@@ -108,8 +110,12 @@ Public Class StartTests
         Dim seen As String = ""
         Dim t As New Threading.Thread(
             Sub()
-                Using answer As New DialogAnswerer("是"), f As New FormMain
-                    f.Show()
+                Using answer As New DialogAnswerer("是")
+                    Try
+                        Call New FormMain().Show()
+                    Catch ex As ObjectDisposedException
+                        ' Application.Exit closed the form while it was loading.
+                    End Try
                     seen = answer.Seen.First()
                 End Using
             End Sub)
