@@ -1,6 +1,6 @@
 ' Stand-in for the device shell's Microsoft.WindowsCE.Forms (Notification and
 ' SystemSettings.ScreenOrientation), which exists only on Windows Mobile. A Notification made
-' visible shows its text in a small window; the screen orientation is only kept.
+' visible shows its text in a small window, closed by a tap; the screen orientation is only kept.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
@@ -33,6 +33,7 @@ Namespace Microsoft.WindowsCE.Forms
                 If value And shown Is Nothing Then
                     shown = New Form With {.Text = Caption, .TopMost = True, .ShowInTaskbar = False, .Size = New Size(220, 90)}
                     shown.Controls.Add(New Label With {.Text = textValue, .Dock = DockStyle.Fill})
+                    AddHandler shown.Controls(0).Click, Sub() Visible = False
                     AddHandler shown.FormClosed, Sub() shown = Nothing
                     shown.Show()
                 ElseIf Not value And shown IsNot Nothing Then

@@ -19,10 +19,7 @@ Public Class FinderTests
 
     Public Sub New()
         Directory.CreateDirectory(dir)
-        Dim bin As String = Path.GetDirectoryName(GetType(FormMain).Assembly.Location)
-        Using p As Process = Process.Start(New ProcessStartInfo("mono", "sdfmake.exe """ & Path.Combine(dir, "ds_shop.sdf") & """ ds_shop.sql") With {.WorkingDirectory = bin, .UseShellExecute = False})
-            p.WaitForExit()
-        End Using
+        MakeLocalDatabase(Path.Combine(dir, "ds_shop.sdf"))
         AppPath = dir
         ConLocal = New SqlCeConnection("Data Source=" + AppPath + "\ds_shop.sdf;Persist Security Info=False;Max Database Size=1500;SSCE:Max Buffer Size=4096")
         LoadingLocalDate = False
@@ -43,12 +40,6 @@ Public Class FinderTests
         Directory.Delete(dir, True)
     End Sub
 
-    Private Shared Function MakePicture() As Byte()
-        Using b As New Bitmap(6, 4), ms As New MemoryStream()
-            b.Save(ms, Imaging.ImageFormat.Png)
-            Return ms.ToArray()
-        End Using
-    End Function
 
     ''' <summary>Types the text, sets the boxes and presses 查询; gives the grid's rows.</summary>
     Private Function Find(ByVal text As String, Optional ByVal fuzzy As Boolean = False, Optional ByVal pictures As Boolean = False, Optional ByVal barcodeOnly As Boolean = False) As DataView

@@ -21,10 +21,7 @@ Public Class SendTests
 
     Public Sub New()
         Directory.CreateDirectory(dir)
-        Dim bin As String = Path.GetDirectoryName(GetType(FormMain).Assembly.Location)
-        Using p As Process = Process.Start(New ProcessStartInfo("mono", "sdfmake.exe """ & Path.Combine(dir, "ds_shop.sdf") & """ ds_shop.sql") With {.WorkingDirectory = bin, .UseShellExecute = False})
-            p.WaitForExit()
-        End Using
+        MakeLocalDatabase(Path.Combine(dir, "ds_shop.sdf"))
         AppPath = dir
         ConLocal = New SqlCeConnection("Data Source=" + AppPath + "\ds_shop.sdf")
         ConSetting = Nothing

@@ -16,9 +16,7 @@ Public Class StartTests
         Environment.CurrentDirectory = dir
         File.Delete(Path.Combine(dir, "setting.sdf"))
         File.Delete(Path.Combine(dir, "ds_shop.sdf"))
-        Using p As Process = Process.Start(New ProcessStartInfo("mono", "sdfmake.exe ds_shop.sdf ds_shop.sql") With {.WorkingDirectory = dir, .UseShellExecute = False})
-            p.WaitForExit()
-        End Using
+        MakeLocalDatabase(Path.Combine(dir, "ds_shop.sdf"))
         CusConnectionString1 = ""
         localPtable2 = Nothing
         InitDBlocal = True

@@ -23,10 +23,7 @@ Public Class SyncTests
     Private ReadOnly said As New List(Of String)
 
     Public Sub New()
-        Dim bin As String = Path.GetDirectoryName(GetType(FormMain).Assembly.Location)
-        Using p As Process = Process.Start(New ProcessStartInfo("mono", "sdfmake.exe """ & Path.Combine(dir, "ds_shop.sdf") & """ ds_shop.sql") With {.WorkingDirectory = bin, .UseShellExecute = False})
-            p.WaitForExit()
-        End Using
+        MakeLocalDatabase(Path.Combine(dir, "ds_shop.sdf"))
         ' As FormMain_Load on the first start: the local database and a new setting.sdf.
         AppPath = dir
         ConLocal = New SqlCeConnection("Data Source=" + AppPath + "\ds_shop.sdf;Persist Security Info=False;Max Database Size=1500;SSCE:Max Buffer Size=4096")
@@ -45,12 +42,6 @@ Public Class SyncTests
         form.ComboBoxServerName.Text = "127.0.0.1," & port
     End Sub
 
-    Private Shared Function MakePicture() As Byte()
-        Using b As New Bitmap(4, 4), ms As New MemoryStream()
-            b.Save(ms, Imaging.ImageFormat.Png)
-            Return ms.ToArray()
-        End Using
-    End Function
 
     ''' <summary>Runs a statement on the server's ds_shop; @img is the picture given; answers the first value.</summary>
     Private Function Remote(ByVal sql As String, Optional ByVal img As Byte() = Nothing) As String

@@ -64,6 +64,22 @@ End Class
 
 Public Module TestHelpers
 
+    ''' <summary>Makes a fresh, empty local database from the program's schema script, as the build does.</summary>
+    Public Sub MakeLocalDatabase(ByVal sdf As String)
+        Dim bin As String = IO.Path.GetDirectoryName(GetType(iCart2013.FormMain).Assembly.Location)
+        Using p As Process = Process.Start(New ProcessStartInfo("mono", "sdfmake.exe """ & sdf & """ ds_shop.sql") With {.WorkingDirectory = bin, .UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+    End Sub
+
+    ''' <summary>A small PNG picture (6x4) for the products' Image column.</summary>
+    Public Function MakePicture() As Byte()
+        Using b As New Bitmap(6, 4), ms As New IO.MemoryStream()
+            b.Save(ms, Imaging.ImageFormat.Png)
+            Return ms.ToArray()
+        End Using
+    End Function
+
     ''' <summary>Lets the forms work (timers, threads reporting back) until the condition holds or the time is up.</summary>
     Public Function WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
         Dim until As DateTime = DateTime.Now.AddSeconds(seconds)

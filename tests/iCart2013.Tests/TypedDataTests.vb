@@ -19,10 +19,7 @@ Public Class TypedDataTests
         For Each f As String In {sdf, sdf & "-wal", sdf & "-shm"}
             File.Delete(f)
         Next
-        Dim make As New ProcessStartInfo("mono", "sdfmake.exe ds_shop.sdf ds_shop.sql") With {.WorkingDirectory = dir, .UseShellExecute = False}
-        Using p As Process = Process.Start(make)
-            p.WaitForExit()
-        End Using
+        MakeLocalDatabase(sdf)
         Using con As New SqlCeConnection("Data Source=" & sdf)
             con.Open()
             For Each p As Object() In {New Object() {1, "6901", "B02", "Tea", Nothing}, New Object() {2, "6902", "A01", "Rice", Picture}}
