@@ -6,6 +6,7 @@ Imports System.Collections.Generic
 Imports System.ComponentModel
 Imports System.Data.Common
 Imports System.Data.SqlTypes
+Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 Imports SqlServerCeStub
 
@@ -270,7 +271,14 @@ Namespace System.Data.SqlServerCe
         Public Function ExecuteResultSet(ByVal options As ResultSetOptions, ByVal resultSet As SqlCeResultSet) As SqlCeResultSet
             Using c As SqliteCommand = Build()
                 If type <> CommandType.TableDirect Then
-                    resultSet.Load(c, Nothing, Nothing, options)
+                    ' A plain query of one table opened Updatable writes back to that table, as a table's does.
+                    Dim one As Match = Regex.Match(c.CommandText, "^\s*SELECT\s+((?:(?!\bDISTINCT\b|\bFROM\b)[^(])+?)\s+FROM\s+\[?(\w+)\]?((?!\b(?:JOIN|GROUP|UNION)\b).)*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+                    If one.Success AndAlso (options And ResultSetOptions.Updatable) <> 0 Then
+                        c.CommandText = "SELECT rowid AS [rowid$], " & c.CommandText.Substring(one.Groups(1).Index)
+                        resultSet.Load(c, conn, one.Groups(2).Value, options, True)
+                    Else
+                        resultSet.Load(c, Nothing, Nothing, options)
+                    End If
                     Return resultSet
                 End If
                 Dim order As New List(Of String)
@@ -564,7 +572,8 @@ Namespace System.Data.SqlServerCe
     End Class
 
     ''' <summary>
-    ''' The rows of a query or table, held in a DataTable. Opened Updatable by TableDirect, inserts,
+    ''' The rows of a query or table, held in a DataTable. Opened Updatable by TableDirect (or on a plain
+    ''' query of one table), inserts,
     ''' Set* calls, deletes and edits made through ResultSetView are written to the table at once.
     ''' </summary>
     Public Class SqlCeResultSet
@@ -573,6 +582,7 @@ Namespace System.Data.SqlServerCe
         Private ReadOnly table As New DataTable
         Private view As ResultSetView
         Private ReadOnly rowids As New Dictionary(Of DataRow, Long)
+        Private ReadOnly baseNames As New List(Of String)   ' the table's column behind each column
         Private conn As SqlCeConnection
         Private tableName As String
         Private updatable As Boolean
@@ -581,13 +591,15 @@ Namespace System.Data.SqlServerCe
         Private busy As Boolean
         Private insertCmd, updateCmd, deleteCmd, rowidCmd As SqliteCommand
 
-        Friend Sub Load(ByVal c As SqliteCommand, ByVal connection As SqlCeConnection, ByVal tableName As String, ByVal options As ResultSetOptions)
+        Friend Sub Load(ByVal c As SqliteCommand, ByVal connection As SqlCeConnection, ByVal tableName As String, ByVal options As ResultSetOptions, Optional ByVal query As Boolean = False)
             conn = connection
             Me.tableName = tableName
             updatable = tableName IsNot Nothing AndAlso (options And ResultSetOptions.Updatable) <> 0
             Dim first As Integer = If(tableName Is Nothing, 0, 1)   ' a table's column 0 is its rowid
             Using r As SqliteDataReader = c.ExecuteReader()
+                Dim schema As DataTable = r.GetSchemaTable()
                 For i As Integer = first To r.FieldCount - 1
+                    baseNames.Add(Convert.ToString(schema.Rows(i)("BaseColumnName")))
                     Dim name As String = r.GetName(i)
                     Do While table.Columns.Contains(name)
                         name &= "1"
@@ -613,7 +625,7 @@ Namespace System.Data.SqlServerCe
                     Do While r.Read()
                         If Convert.ToInt32(r.GetValue(5)) > 0 Then
                             keys += 1
-                            If String.Equals(r.GetString(2), "INTEGER", StringComparison.OrdinalIgnoreCase) Then identity = Convert.ToInt32(r.GetValue(0))
+                            If String.Equals(r.GetString(2), "INTEGER", StringComparison.OrdinalIgnoreCase) Then identity = baseNames.IndexOf(r.GetString(1))
                         End If
                     Loop
                 End Using
@@ -622,6 +634,7 @@ Namespace System.Data.SqlServerCe
                 AddHandler table.RowDeleted, AddressOf ViewRowDeleted
             End If
             view = New ResultSetView(table, updatable)
+            If query Then view.AllowNew = False   ' a query's rows are edited and deleted, not added
         End Sub
 
         Public ReadOnly Property ResultSetView As ResultSetView
@@ -801,7 +814,7 @@ Namespace System.Data.SqlServerCe
         Private Function ColumnList(ByVal format As String) As String
             Dim parts As New List(Of String)
             For i As Integer = 0 To table.Columns.Count - 1
-                If i <> identity Then parts.Add(String.Format(format, table.Columns(i).ColumnName, i))
+                If i <> identity AndAlso baseNames(i) <> "" Then parts.Add(String.Format(format, baseNames(i), i))
             Next
             Return String.Join(", ", parts)
         End Function
