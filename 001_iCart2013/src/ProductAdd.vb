@@ -44,6 +44,33 @@ Public Class ProductAdd
                     ' TYPE 1 marks the row as new. The edit path writes TYPE 2.
                     queryString = "INSERT INTO  ProductsModify (PID,TYPE) VALUES(" & PID & ",1)"
                     SQL_quiryLocal(queryString, False)
+                    Try
+                        ' The order line is written before the question, whose Yes clears the boxes.
+                        If 库存TextBox.Text <> 0 Then
+                            ' OID is reused once set. The latest OrderID is looked up only while it is
+                            ' 0, so the line joins the newest order.
+                            If OID = 0 Then
+                                Dim pcount As String
+
+                                pcount = SQL_quiryLocal("select max(OrderID) as pcount from Orders", True)
+                                If pcount.Length > 0 Then
+                                    If IsNumeric(pcount) Then
+                                        OID = pcount
+                                    Else
+                                        OID = 1
+                                    End If
+                                Else
+                                    OID = 1
+                                End If
+                            End If
+
+                            queryString = "INSERT INTO [OrderDetails] ([OrderID],[ProductID], [BarCode], [UserCode], [ProductName], [UnitPrice], [Quantity]) VALUES (" & OID & "," & PID & ",N'" & 条码TextBox.Text.Replace("'", "''") & "',N'" & 编号TextBox.Text.Replace("'", "''") & "',N'" & 商品TextBox.Text.Replace("'", "''") & "'," & SqlNumber(售价TextBox.Text) & "," & SqlNumber(库存TextBox.Text) & ");"
+                            SQL_quiryLocal(queryString, False)
+
+                        End If
+                    Catch ex As Exception
+                    End Try
+
                     ' Style 4 shows Yes and No buttons.
                     Dim intYesNo As MsgBoxResult = MsgBox("继续新添商品按[是],返回按[否]", 4, "询问")
 
@@ -58,33 +85,6 @@ Public Class ProductAdd
                         库存TextBox.Text = ""
                         条码TextBox.Focus()
                     End If
-
-                    Try
-                        If 库存TextBox.Text = 0 Then
-                            Exit Sub
-                        End If
-                        ' OID is reused once set. The latest OrderID is looked up only while it is
-                        ' 0, so the line joins the newest order.
-                        If OID = 0 Then
-                            Dim pcount As String
-
-                            pcount = SQL_quiryLocal("select max(OrderID) as pcount from Orders", True)
-                            If pcount.Length > 0 Then
-                                If IsNumeric(pcount) Then
-                                    OID = pcount
-                                Else
-                                    OID = 1
-                                End If
-                            Else
-                                OID = 1
-                            End If
-                        End If
-
-                        queryString = "INSERT INTO [OrderDetails] ([OrderID],[ProductID], [BarCode], [UserCode], [ProductName], [UnitPrice], [Quantity]) VALUES (" & OID & "," & PID & ",N'" & 条码TextBox.Text.Replace("'", "''") & "',N'" & 编号TextBox.Text.Replace("'", "''") & "',N'" & 商品TextBox.Text.Replace("'", "''") & "'," & SqlNumber(售价TextBox.Text) & "," & SqlNumber(库存TextBox.Text) & ");"
-                        SQL_quiryLocal(queryString, False)
-
-                    Catch ex As Exception
-                    End Try
 
 
                     ' This keeps the add path out of the update code below.

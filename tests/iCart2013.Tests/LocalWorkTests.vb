@@ -18,10 +18,7 @@ Public Class LocalWorkTests
 
     Public Sub New()
         Directory.CreateDirectory(dir)
-        Dim bin As String = Path.GetDirectoryName(GetType(FormMain).Assembly.Location)
-        Using p As Process = Process.Start(New ProcessStartInfo("mono", "sdfmake.exe """ & Path.Combine(dir, "ds_shop.sdf") & """ ds_shop.sql") With {.WorkingDirectory = bin, .UseShellExecute = False})
-            p.WaitForExit()
-        End Using
+        MakeLocalDatabase(Path.Combine(dir, "ds_shop.sdf"))
         ' As FormMain_Load: the local database beside the program, setting.sdf made with its Config table.
         AppPath = dir
         ConLocal = New SqlCeConnection("Data Source=" + AppPath + "\ds_shop.sdf;Persist Security Info=False;Max Database Size=1500;SSCE:Max Buffer Size=4096")
@@ -40,13 +37,6 @@ Public Class LocalWorkTests
         AddProduct(1, "6901001", "A01", "Green Tea", 2.5D, Picture)
         AddProduct(2, "6902002", "B02", "Rice", 4D, Nothing)
     End Sub
-
-    Private Shared Function MakePicture() As Byte()
-        Using b As New Bitmap(4, 4), ms As New MemoryStream()
-            b.Save(ms, Imaging.ImageFormat.Png)
-            Return ms.ToArray()
-        End Using
-    End Function
 
     Private Sub AddProduct(ByVal pid As Integer, ByVal barcode As String, ByVal code As String, ByVal name As String, ByVal price As Decimal, ByVal image As Byte())
         Dim cmd As New SqlCeCommand("INSERT INTO Products (PID, BarCode, UserCode, ProductName, PricePurchase, UnitPrice, UnitsInStock, Image) VALUES (@pid, @bar, @code, @name, 1, @price, 10, @img)", ConLocal)
@@ -184,6 +174,18 @@ Public Class LocalWorkTests
         Assert.Equal("Long Rice", Scalar("SELECT ProductName FROM Products WHERE PID = 2"))
         Assert.Equal("3 1|2 2", Scalar("SELECT group_concat(PID || ' ' || TYPE, '|') FROM ProductsModify"))
         ' The new product's stock became a line of the current order.
+        Assert.Equal({"1 3 5"}, Lines())
+    End Sub
+
+    <Fact>
+    Public Sub ProductAdd_ContinuingToAddStillRecordsTheStockLine()
+        Dim add As ProductAdd = Shown(Of ProductAdd)()
+        add.条码TextBox.Text = "6903003" : add.编号TextBox.Text = "C03" : add.商品TextBox.Text = "Salt"
+        add.进价TextBox.Text = "1" : add.售价TextBox.Text = "3" : add.库存TextBox.Text = "5"
+        Using New DialogAnswerer("Yes")
+            add.MenuItem2.PerformClick()
+        End Using
+        Assert.Equal("", add.库存TextBox.Text)
         Assert.Equal({"1 3 5"}, Lines())
     End Sub
 
