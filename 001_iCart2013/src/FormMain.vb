@@ -84,9 +84,9 @@ Public Class FormMain
                 FormDialog.LabelMsg.Text = msgin
                 Dim result As DialogResult = FormDialog.ShowDialog()
                 ' Only Yes exits; any other answer lets loading continue with ConLocal never
-                ' assigned.
+                ' assigned. Mono's Application.Exit throws during Load, so the program is ended here.
                 If result = Windows.Forms.DialogResult.Yes Then
-                    Application.Exit()
+                    Environment.Exit(0)
                     Exit Sub
                 End If
 

@@ -99,7 +99,7 @@ Public Class FormOrderPIC
 
     Private Sub ButtonAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click
         Dim i As Integer = DataGridProducts.CurrentRowIndex
-        If i < 0 Then Exit Sub
+        If i < 0 OrElse i >= DataGridProducts.BindingContext(DataGridProducts.DataSource).Count Then Exit Sub
         AddOrderLine(DataGridProducts.Item(i, 6), DataGridProducts.Item(i, 4), DataGridProducts.Item(i, 0), DataGridProducts.Item(i, 1), DataGridProducts.Item(i, 2), 1)
         StatusBar1.Text = "已加入 " & DataGridProducts.Item(i, 1).ToString & " (单据 " & OID & ")"
     End Sub
@@ -112,7 +112,7 @@ Public Class FormOrderPIC
 
     Private Sub MenuItemEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemEdit.Click
         Dim i As Integer = DataGridProducts.CurrentRowIndex
-        If i < 0 Then Exit Sub
+        If i < 0 OrElse i >= DataGridProducts.BindingContext(DataGridProducts.DataSource).Count Then Exit Sub
         Dim form As New ProductAdd
         form.editid = DataGridProducts.Item(i, 6)
         form.条码TextBox.Text = DataGridProducts.Item(i, 4).ToString

@@ -133,6 +133,7 @@ Partial Public Class FormSync
             StatusBar1.Text = "远端主机离线  可用内存" + NowMemory()
         End If
         MenuItem5.Enabled = False
+        MenuItem4.Enabled = False
         TabControl1.SelectedIndex = 0
         ' When sentDates is set, the form opens on tab 3 and starts sending during Load, before it
         ' is first shown.

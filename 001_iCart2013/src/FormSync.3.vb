@@ -336,7 +336,11 @@ Partial Public Class FormSync
 
 
     Private Sub MenuItem12_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
-        Application.Exit()
+        ' Mono's Application.Exit closes every window but leaves Application.Run waiting, so the
+        ' program is ended here once no window (FormMain's exit question) cancels the exit.
+        Dim args As New System.ComponentModel.CancelEventArgs
+        Application.Exit(args)
+        If Not args.Cancel Then Environment.Exit(0)
     End Sub
 
     Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

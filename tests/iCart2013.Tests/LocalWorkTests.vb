@@ -124,6 +124,16 @@ Public Class LocalWorkTests
     End Sub
 
     <Fact>
+    Public Sub OrderPIC_SearchFindingNothingLeavesNothingToAddOrEdit()
+        Dim f As FormOrderPIC = Shown(Of FormOrderPIC)()
+        f.find("zzz")
+        Assert.Equal("0 记录", f.StatusBar1.Text)
+        f.ButtonAdd.PerformClick()
+        f.MenuItemEdit.PerformClick()
+        Assert.Empty(Lines())
+    End Sub
+
+    <Fact>
     Public Sub CurrentOrder_IsOIDElseTheNewestOrderElseOne()
         FormOrderPIC.AddOrderLine(1, "6901001", "A01", "Green Tea", 2.5D, 1)
         SQL_quiryLocal("INSERT INTO Orders (Remark) VALUES ('first')", False)

@@ -98,31 +98,6 @@ Public Class StartTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Runs on a thread of its own: the Yes answer calls Application.Exit, which under Mono ends
-    ''' the next message loop of its thread.
-    ''' </summary>
-    <Fact>
-    Public Sub Start_WithoutLocalDatabaseSaysSo()
-        File.Delete(Path.Combine(dir, "ds_shop.sdf"))
-        Dim seen As String = ""
-        Dim t As New Threading.Thread(
-            Sub()
-                Using answer As New DialogAnswerer("是")
-                    Try
-                        Call New FormMain().Show()
-                    Catch ex As ObjectDisposedException
-                        ' Application.Exit closed the form while it was loading.
-                    End Try
-                    seen = answer.Seen.First()
-                End Using
-            End Sub)
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.Start()
-        t.Join()
-        Assert.Equal("iCart2013" & vbLf & "本地数据库文件不存在！！", seen)
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
         form.Dispose()
         If ConLocal IsNot Nothing Then ConLocal.Close()

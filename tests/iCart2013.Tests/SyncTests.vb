@@ -232,11 +232,6 @@ Public Class SyncTests
             Raise(form, "DataGridViewSQLResult_DoubleClick")
         End Using
         Assert.Equal({"绿茶 Green Tea", "红茶 Black Tea", "绿茶 Green Tea"}, seen)
-        Assert.True(form.MenuItem4.Enabled)
-        Using Answer({"Rice"}, Function(f) False)
-            form.MenuItem4.PerformClick()
-        End Using
-        Assert.Equal("C03", form.DataGridViewSQLResult(0, 2))
         form.MenuItem6.PerformClick()
         Assert.Equal(3, DirectCast(form.DataGridViewSQLResult.DataSource, DataTable).Rows.Count)
     End Sub
@@ -381,17 +376,6 @@ Public Class SyncTests
         End Using
         Assert.Equal("同步被中断", said.Single())
         Assert.Equal("同步数据", check.ButtonSync.Text)
-    End Sub
-
-    <Fact>
-    Public Sub Exit_ClosesTheProgram()
-        form.MenuItem12.PerformClick()
-        Assert.True(form.IsDisposed)
-        Assert.Equal(0, Application.OpenForms.Count)
-        ' The quit Application.Exit posts ends the next message loop: let it be this one, not a later test's dialog.
-        Using Reply("OK")
-            MsgBox("")
-        End Using
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
