@@ -171,7 +171,7 @@ Public Class FormCart
 
         Select Case DefaultOrderType1
             Case "PanHuo"
-                MenuItemPanhuo.Checked = Not MenuItemPanhuo.Checked
+                MenuItemPanhuo.Checked = True
                 MenuItemPucharse.Checked = False
                 MenuItemOrder.Checked = False
                 Me.Text = MenuItemPanhuo.Text
@@ -220,6 +220,8 @@ Public Class FormCart
         If FormRemoteSelectEmploye.ShowDialog() = Windows.Forms.DialogResult.Yes Then
             EmployeeID = FormRemoteSelectEmploye.ComboBox1.SelectedValue
             remark = "盘点 " & cliente & "  " & Now() & FormRemoteSelectEmploye.TextBoxRemark.Text
+        Else
+            Return
         End If
         '-------------------------------------------------------
         Try
@@ -320,6 +322,8 @@ Public Class FormCart
         If FormRemoteSelectEmploye.ShowDialog() = Windows.Forms.DialogResult.Yes Then
             EmployeeID = FormRemoteSelectEmploye.ComboBox1.SelectedValue
             remark = "进货 " & cliente & "  " & Now() & FormRemoteSelectEmploye.TextBoxRemark.Text
+        Else
+            Return
         End If
         '-------------------------------------------------------
         Try
@@ -421,6 +425,8 @@ Public Class FormCart
         If FormRemoteSelectEmploye.ShowDialog() = Windows.Forms.DialogResult.Yes Then
             EmployeeID = FormRemoteSelectEmploye.ComboBox1.SelectedValue
             remark = "销售 " & cliente & "  " & Now() & FormRemoteSelectEmploye.TextBoxRemark.Text
+        Else
+            Return
         End If
         '-------------------------------------------------------
         If FormRemoteSelectCustomer.ShowDialog() = Windows.Forms.DialogResult.Yes Then
@@ -608,7 +614,12 @@ Public Class FormCart
         If MsgBox("清空购物车吗?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
 
-            SQL_quiryLocal("delete OrderDetails", False)
+            ' As the cart shows them: the chosen order's lines, or all lines when none is chosen.
+            If OID = 0 Then
+                SQL_quiryLocal("delete OrderDetails", False)
+            Else
+                SQL_quiryLocal("delete OrderDetails where OrderID=" & OID, False)
+            End If
 
             LoadOrderDetails()
         End If

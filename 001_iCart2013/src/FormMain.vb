@@ -104,6 +104,7 @@ Public Class FormMain
                 ' ConSetting is left open; on later runs it is created but not opened here.
                 Dim SqlCeEngine1 As SqlCeEngine = New SqlCeEngine("Data Source =" + AppPath + "\setting.sdf")
                 SqlCeEngine1.CreateDatabase()
+                SqlCeEngine1.Dispose()
                 ConSetting = New SqlCeConnection("Data Source=" + AppPath + "\setting.sdf;Persist Security Info=False;Max Database Size=100")
                 ConSetting.Open()
                 Dim cmd As SqlCeCommand = ConSetting.CreateCommand()
@@ -151,7 +152,7 @@ Public Class FormMain
             StatusBar1.Text = "远程离线  可用内存" + NowMemory()
 
         End If
-        If Not localPtable2 Is Nothing Then
+        If Not localPtable2 Is Nothing And Not StatusBar1.Text.EndsWith(" 预载完成") Then
             StatusBar1.Text += " 预载完成"
         End If
     End Sub

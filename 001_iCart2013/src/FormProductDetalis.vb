@@ -19,32 +19,37 @@ Public Class FormProductDetalis
 
     End Sub
     ''' <summary>
-    ''' Shows the grid row at nowPos. DataGrid.Item takes the row first, then the column.
+    ''' Shows the grid row at nowPos, kept to the first or last row when a step goes past either end.
+    ''' DataGrid.Item takes the row first, then the column.
     ''' </summary>
     Public Sub showxxx()
+        nowPos = Math.Max(0, Math.Min(nowPos, BindingContext(DataGridViewSQLResult.DataSource).Count - 1))
         Dim dp As Integer = nowPos
         Dim ttb As Bitmap
         Dim theArray() As Byte
 
         Try
-            ' Columns 3, 1, 2, 6 and 5 fill name, barcode, item code, stock and price. If one read
-            ' fails, the rest are skipped and those labels keep their earlier text.
-            LabelP1.Text = Me.DataGridViewSQLResult.Item(dp, 3)
-            LabelP2.Text = Me.DataGridViewSQLResult.Item(dp, 1)
-            LabelP3.Text = Me.DataGridViewSQLResult.Item(dp, 2)
-            LabelP4.Text = Me.DataGridViewSQLResult.Item(dp, 6)
-            LabelP5.Text = FormatNumber_SaleDiamelBits(Me.DataGridViewSQLResult.Item(dp, 5))
+            ' Columns 3, 1, 2, 6 and 5 fill name, barcode, item code, stock and price; an empty
+            ' cell shows as empty text. If one read fails, the rest are skipped and those labels
+            ' keep their earlier text.
+            LabelP1.Text = Me.DataGridViewSQLResult.Item(dp, 3).ToString
+            LabelP2.Text = Me.DataGridViewSQLResult.Item(dp, 1).ToString
+            LabelP3.Text = Me.DataGridViewSQLResult.Item(dp, 2).ToString
+            LabelP4.Text = Me.DataGridViewSQLResult.Item(dp, 6).ToString
+            LabelP5.Text = FormatNumber_SaleDiamelBits(Me.DataGridViewSQLResult.Item(dp, 5).ToString)
         Catch ex As Exception
 
         End Try
 
-        ' Column 7 holds the photo as image bytes. On DBNull the previous photo stays shown.
+        ' Column 7 holds the photo as image bytes; a row without one shows no photo.
         If Me.DataGridViewSQLResult.Item(dp, 7) IsNot DBNull.Value Then
 
             theArray = DataGridViewSQLResult.Item(dp, 7)
             Dim ms As New System.IO.MemoryStream(theArray)
             ttb = New Bitmap(ms)
             PictureBoxRemote.Image = ttb
+        Else
+            PictureBoxRemote.Image = Nothing
         End If
 
     End Sub

@@ -14,7 +14,8 @@ Public Class FormRemoteSelectCustomer
     End Sub
 
     Private Sub FormRemoteSelectCustomer_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        Me.DialogResult = Windows.Forms.DialogResult.Yes
+        ' The title bar's ok closes with OK, which counts as the choice; a cancel or a plain close stays one.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK Then Me.DialogResult = Windows.Forms.DialogResult.Yes
     End Sub
 
 

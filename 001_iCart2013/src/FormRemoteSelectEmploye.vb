@@ -15,7 +15,8 @@ Public Class FormRemoteSelectEmploye
     End Sub
 
     Private Sub FormRemoteSelectEmploye_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Me.DialogResult = Windows.Forms.DialogResult.Yes
+        ' The title bar's ok closes with OK, which counts as the choice; a cancel or a plain close stays one.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK Then Me.DialogResult = Windows.Forms.DialogResult.Yes
     End Sub
 
     Private Sub FormRemoteSelectEmploye_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

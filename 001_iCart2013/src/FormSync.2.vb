@@ -5,7 +5,8 @@ Partial Public Class FormSync
 
     ''' <summary>
     ''' Downloads URL synchronously into Filename while showing byte progress in Prog and MB
-    ''' progress in Txt. The bar is hidden again only when the read loop ends normally.
+    ''' progress in Txt. The bar is hidden again only when the read loop ends normally. The file is
+    ''' written as Filename.new and takes the place of Filename only once the whole body is in.
     ''' </summary>
     Public Shared Sub DownFile(ByVal URL As String, ByVal Filename As String, ByVal Prog As ProgressBar, ByVal Txt As StatusBar)
         Prog.Visible = True
@@ -13,11 +14,12 @@ Partial Public Class FormSync
         Dim request As System.Net.HttpWebRequest = CType(System.Net.WebRequest.Create(URL), System.Net.HttpWebRequest)
         response = CType(request.GetResponse(), System.Net.HttpWebResponse)
         Dim iLength As Long = response.ContentLength
-        ' Progress is counted in bytes, so Maximum is the body length the response reports.
-        Prog.Maximum = CInt(iLength)
+        ' Progress is counted in bytes, so Maximum is the body length the response reports; -1 when
+        ' the response gives none, and then the bar is left as it is.
+        If iLength >= 0 Then Prog.Maximum = CInt(iLength)
         Dim stream3 As System.IO.Stream = response.GetResponseStream()
-        ' FileMode.Create replaces any existing file with the same name.
-        Dim stream2 As System.IO.Stream = New System.IO.FileStream(Filename, System.IO.FileMode.Create)
+        ' FileMode.Create replaces any earlier unfinished download.
+        Dim stream2 As System.IO.Stream = New System.IO.FileStream(Filename & ".new", System.IO.FileMode.Create)
         Dim iStartPos As Long = 0
         '------定义一个1K的缓冲--------
         Dim btArray(1024) As Byte
@@ -33,7 +35,7 @@ Partial Public Class FormSync
             Application.DoEvents()
             '------写入缓冲到文件-----
             stream2.Write(btArray, 0, intSize)
-            Prog.Value = CInt(iStartPos)
+            If iLength >= 0 Then Prog.Value = CInt(iStartPos)
             intSize = stream3.Read(btArray, 0, btArray.Length)
             Application.DoEvents()
             ' Worked example: 1572864 bytes / 1024 / 102.4 = 15 tenths of a MB, and CInt(15) / 10
@@ -46,6 +48,9 @@ Partial Public Class FormSync
         '-----显示完成---
         stream2.Close()
         stream3.Close()
+        If iLength >= 0 And iStartPos <> iLength Then Throw New System.IO.IOException("下载不完整")
+        System.IO.File.Copy(Filename & ".new", Filename, True)
+        System.IO.File.Delete(Filename & ".new")
     End Sub
 
     Private Sub ComboBoxDefaultConnecting_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxDefaultConnecting.SelectedIndexChanged
@@ -60,32 +65,32 @@ Partial Public Class FormSync
                 ComboBoxDBname.Items.Add("ds_shop")
                 ComboBoxDBname.Items.Add("刷新")
                 ComboBoxDBname.SelectedIndex = 0
-                user_name = "sa"
-                password = "YourSaPasswordHere"
+                user_name = SqlUser
+                password = SqlPassword
             Case 1
                 ComboBoxServerName.Text = CusConnectionString2
                 ComboBoxDBname.Items.Clear()
                 ComboBoxDBname.Items.Add("ds_shop")
                 ComboBoxDBname.Items.Add("刷新")
                 ComboBoxDBname.SelectedIndex = 0
-                user_name = "sa"
-                password = "YourSaPasswordHere"
+                user_name = SqlUser
+                password = SqlPassword
             Case 2
                 ComboBoxServerName.Text = CusConnectionString3
                 ComboBoxDBname.Items.Clear()
                 ComboBoxDBname.Items.Add("ds_shop")
                 ComboBoxDBname.Items.Add("刷新")
                 ComboBoxDBname.SelectedIndex = 0
-                user_name = "sa"
-                password = "YourSaPasswordHere"
+                user_name = SqlUser
+                password = SqlPassword
             Case 3
                 ComboBoxServerName.Text = CusConnectionString4
                 ComboBoxDBname.Items.Clear()
                 ComboBoxDBname.Items.Add("ds_shop")
                 ComboBoxDBname.Items.Add("刷新")
                 ComboBoxDBname.SelectedIndex = 0
-                user_name = "sa"
-                password = "YourSaPasswordHere"
+                user_name = SqlUser
+                password = SqlPassword
             Case 4
                 Dim SN As String = InputBox("请输入服务器IP或者名称", "Server IP", ".")
                 ' InputBox returns an empty string on Cancel. Returning here keeps the previous
@@ -102,16 +107,16 @@ Partial Public Class FormSync
                 ComboBoxDBname.Items.Add("ds_shop")
                 ComboBoxDBname.Items.Add("刷新")
                 ComboBoxDBname.SelectedIndex = 0
-                user_name = "sa"
-                password = InputBox("请输入sa密码", "sa密码", "YourSaPasswordHere")
+                user_name = SqlUser
+                password = InputBox("请输入sa密码", "sa密码", SqlPassword)
             Case Else
                 ComboBoxServerName.Text = ComboBoxDefaultConnecting.Text
                 ComboBoxDBname.Items.Clear()
                 ComboBoxDBname.Items.Add("ds_shop")
                 ComboBoxDBname.Items.Add("刷新")
                 ComboBoxDBname.SelectedIndex = 0
-                user_name = "sa"
-                password = "YourSaPasswordHere"
+                user_name = SqlUser
+                password = SqlPassword
 
         End Select
 

@@ -403,6 +403,9 @@ Partial Public Class FormSync
                     DataGridViewSQLResult.DataSource = loadTable(sql, True)
                 End If
             Catch ex As Exception
+                ' Rows left from an earlier view are no products: the empty grid ends below in the
+                ' error status.
+                DataGridViewSQLResult.DataSource = Nothing
             End Try
 
             StatusBar1.Text = "商品信息下载完毕...清除本地数据..."
@@ -423,7 +426,12 @@ Partial Public Class FormSync
                     Me.Text = "远程" & NowMemory()
                     Application.DoEvents()
 
-                    ' The timer polls ProgressBarLocation, which the worker thread advances.
+                    ' The timer polls ProgressBarLocation, which the worker thread advances. The
+                    ' worker reads the grid row by row, so what could put other rows in it stays
+                    ' off until the timer sees the end.
+                    TabControl1.Enabled = False
+                    MenuItem6.Enabled = False
+                    MenuItemUpdateRecord.Enabled = False
                     TimerRefresh.Enabled = True
                     Dim myThread As System.Threading.Thread = New System.Threading.Thread(AddressOf Me.UpdateProducts)
                     myThread.Start()
@@ -491,6 +499,8 @@ Partial Public Class FormSync
                         End Try
 
                         Srs.Insert(updatableRecord, DbInsertOptions.KeepCurrentPosition)
+                        Srs.Dispose()
+                        ImgCmd.Dispose()
 
                     Else
                         cmdIn = "INSERT INTO Products " _
@@ -498,8 +508,8 @@ Partial Public Class FormSync
                                         & "VALUES (" & DataGridViewSQLResult.Item(i, 0) & ",N'" & DataGridViewSQLResult.Item(i, 1).ToString.Replace("'", "''") & "',N'" _
                                         & DataGridViewSQLResult.Item(i, 2).ToString.Replace("'", "''") & "',N'" _
                                         & DataGridViewSQLResult.Item(i, 3).ToString.Replace("'", "''") & "'," _
-                                        & DataGridViewSQLResult.Item(i, 4) & "," _
-                                        & DataGridViewSQLResult.Item(i, 5) & "," _
+                                        & DataGridViewSQLResult.Item(i, 4).ToString.Replace(",", ".") & "," _
+                                        & DataGridViewSQLResult.Item(i, 5).ToString.Replace(",", ".") & "," _
                                         & DataGridViewSQLResult.Item(i, 6) & ");" & vbCrLf
                         Dim getErrorNum As Integer = 0
                         ' The insert is retried while SQL_quiryLocal returns "false". After 20
@@ -519,8 +529,11 @@ Partial Public Class FormSync
                             ' looked up by BarCode.
                             SQL_quirySaveImg(DataGridViewSQLResult.Item(i, 2).ToString.Replace("'", "''"), ImageStrT)
                         Else
-                            PictureBoxRemote.Image = Nothing
-                            PictureBoxRemote.Visible = False
+                            ' The picture box belongs to the form's thread, not to this worker.
+                            Invoke(New MethodInvoker(Sub()
+                                                         PictureBoxRemote.Image = Nothing
+                                                         PictureBoxRemote.Visible = False
+                                                     End Sub))
                         End If
                     End If
 
@@ -553,6 +566,9 @@ Partial Public Class FormSync
         ' guarantees.
         If AddNumber = ProgressBarLocation Then
             TimerRefresh.Enabled = False
+            TabControl1.Enabled = True
+            MenuItem6.Enabled = True
+            MenuItemUpdateRecord.Enabled = True
             ProgressBarLoadProducts.Visible = False
             ProgressBarLoadProducts.Value = 0
             StatusBar1.Text = "完成 " & swValue

@@ -331,7 +331,7 @@ Partial Public Class FormSync
 
     Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Set_TextBoxAppPath.Text = OpenFileDialog1.FileName
+            Set_TextBoxAppPath.Text = System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName)
 
             If System.IO.File.Exists(OpenFileDialog1.FileName) Then
                 Try

@@ -28,16 +28,16 @@ Partial Public Class FormSync
 
                 If ActionType = 1 Then  ' INSERT
                     ' Single quotes are doubled inside text literals. Numeric cells are inserted
-                    ' as unquoted text. ProductName3 gets today's date as day/month/year without
-                    ' padding.
-                    sqlString = "INSERT INTO Products (BarCode,UserCode, ProductName,PricePurchase,UnitPrice,UnitsInStock,ProductName3,Tax) VALUES (N'" & DataGridViewSQLResult(i, 1).ToString.Replace("'", "''") & "',N'" & DataGridViewSQLResult(i, 2).ToString.Replace("'", "''") & "',N'" & DataGridViewSQLResult(i, 3).ToString.Replace("'", "''") & "'," & DataGridViewSQLResult(i, 4) & "," & DataGridViewSQLResult(i, 5) & "," & DataGridViewSQLResult(i, 6) & ",'" & Now.Date.Day & "/" & Now.Date.Month & "/" & Now.Date.Year & "',0.21)"
+                    ' as unquoted text, a decimal comma written as a point. ProductName3 gets
+                    ' today's date as day/month/year without padding.
+                    sqlString = "INSERT INTO Products (BarCode,UserCode, ProductName,PricePurchase,UnitPrice,UnitsInStock,ProductName3,Tax) VALUES (N'" & DataGridViewSQLResult(i, 1).ToString.Replace("'", "''") & "',N'" & DataGridViewSQLResult(i, 2).ToString.Replace("'", "''") & "',N'" & DataGridViewSQLResult(i, 3).ToString.Replace("'", "''") & "'," & DataGridViewSQLResult(i, 4).ToString.Replace(",", ".") & "," & DataGridViewSQLResult(i, 5).ToString.Replace(",", ".") & "," & DataGridViewSQLResult(i, 6) & ",'" & Now.Date.Day & "/" & Now.Date.Month & "/" & Now.Date.Year & "',0.21)"
 
                 ElseIf ActionType = 2 Then 'UPDATE 
                     sqlString = "Update  Products Set BarCode=N'" & DataGridViewSQLResult(i, 1).ToString.Replace("'", "''") & "',"
                     sqlString = sqlString & "UserCode=N'" & DataGridViewSQLResult(i, 2).ToString.Replace("'", "''") & "',"
                     sqlString = sqlString & "ProductName=N'" & DataGridViewSQLResult(i, 3).ToString.Replace("'", "''") & "',"
-                    sqlString = sqlString & "PricePurchase=" & DataGridViewSQLResult(i, 4).ToString & ","
-                    sqlString = sqlString & "UnitPrice=" & DataGridViewSQLResult(i, 5).ToString & ","
+                    sqlString = sqlString & "PricePurchase=" & DataGridViewSQLResult(i, 4).ToString.Replace(",", ".") & ","
+                    sqlString = sqlString & "UnitPrice=" & DataGridViewSQLResult(i, 5).ToString.Replace(",", ".") & ","
                     sqlString = sqlString & "ProductName3='" & Now.Date.Day & "/" & Now.Date.Month & "/" & Now.Date.Year & "'"
                     ' The server row is matched on ProductID using the local PID.
                     sqlString &= " where ProductID=" & DataGridViewSQLResult(i, 0)
@@ -94,12 +94,13 @@ Partial Public Class FormSync
             End Try
 
 
-            ' Reset only when the whole upload runs to the end. The outer catch hides errors and
-            ' leaves the flag unchanged.
+            ' Reset only when the whole upload runs to the end. The outer catch leaves the flag
+            ' unchanged.
             sentDates = False
 
         Catch ex As Exception
-
+            ProgressBar1.Visible = False
+            MsgBox("出现错误" & vbCrLf & ex.Message)
         End Try
 
     End Sub

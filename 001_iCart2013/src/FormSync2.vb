@@ -54,6 +54,8 @@ Partial Public Class FormSync2
                     Exit Sub
                 End If
                 UpdateProductVal = UpdateProductVal + 1
+                ' Lets the stop click and the progress timer run between products.
+                Application.DoEvents()
             Next
 
             If (y = 0 And imgCount = 0) Then

@@ -95,14 +95,15 @@ Public Class FormTest
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Try
             ' Columns 0 to 4 follow the aliases in the search SELECT: barcode, code, name, price,
-            ' stock. Any error in this handler means the details dialog is not shown.
+            ' stock; an empty cell shows as empty text. Any error in this handler means the
+            ' details dialog is not shown.
             If Not Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 1) Is Nothing Then
                 Dim j As String
-                FormTestDetalles.条码Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 0)
-                FormTestDetalles.编号Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 1)
-                FormTestDetalles.商品Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 2)
-                FormTestDetalles.售价Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 3)
-                FormTestDetalles.库存Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 4)
+                FormTestDetalles.条码Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 0).ToString
+                FormTestDetalles.编号Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 1).ToString
+                FormTestDetalles.商品Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 2).ToString
+                FormTestDetalles.售价Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 3).ToString
+                FormTestDetalles.库存Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 4).ToString
                 j = Me.DataGridProducts.CurrentRowIndex
                 Try
                     ' Column 7 is tried first for the image. If the grid has fewer columns, that
@@ -138,6 +139,7 @@ Public Class FormTest
                             FormTestDetalles.PictureBox1.Visible = False
                         End If
                     Catch exx As Exception
+                        FormTestDetalles.PictureBox1.Image = Nothing
                         FormTestDetalles.PictureBox1.Visible = False
                     End Try
                 End Try
@@ -230,7 +232,7 @@ Public Class FormTest
         RS.Read()
         Dim i As Integer
         For i = 0 To Me.AddNumber
-            If i / 100 = CInt(i / 100) Then
+            If i / 100 = CInt(i / 100) And i < Me.AddNumber Then
                 Me.ProgressBarLocation = i / 100
             End If
             Dim myRecord As SqlCeUpdatableRecord = RS.CreateRecord()
@@ -245,6 +247,8 @@ Public Class FormTest
             RS.Insert(myRecord, DbInsertOptions.PositionOnInsertedRow)
 
         Next
+        ' The last value, which the timer takes as the end, is set once every row is in.
+        Me.ProgressBarLocation = Me.AddNumber / 100
         Cursor.Current = Cursors.Default
     End Sub
 
@@ -273,8 +277,8 @@ Public Class FormTest
         Dim ts2 As String = String.Format("{0:00}:{1:00}:{2:00}",
            ts.Minutes, ts.Seconds, ts.Milliseconds / 10)
         StatusBar1.Text = "执行时间:" & ts2
-        ' Completion is detected only by the progress value reaching Maximum (1000, set when i =
-        ' 100000); the worker sets no other flag.
+        ' Completion is detected only by the progress value reaching Maximum (1000, set after the
+        ' last row is in); the worker sets no other flag.
         If Me.ProgressBarLoadProducts.Maximum = Me.ProgressBarLoadProducts.Value Then
             Me.TimerRefresh.Enabled = False
             sw.Stop()

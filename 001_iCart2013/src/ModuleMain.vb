@@ -44,6 +44,9 @@ Module ModuleMain
     Public InitDBlocal As Boolean = True
     Public remoteStockFiter As Boolean = False
     Public sentDates As Boolean = False
+    '远端SQL Server的账号,在iCart2013.exe.config里设置
+    Public SqlUser As String = System.Configuration.ConfigurationManager.AppSettings("SqlUser")
+    Public SqlPassword As String = System.Configuration.ConfigurationManager.AppSettings("SqlPassword")
 
     Public Function SQL_quiry1(ByVal Sql_str As String, Optional ByVal no_msg As Boolean = False) As String
         If Sql_str.Length = 0 Then '如果没有查询语句
@@ -438,7 +441,7 @@ Module ModuleMain
                 SqlCmd = New SqlCeCommand("INSERT INTO Config ([Name],[Value]) VALUES (@name,@value)", ConSetting)
                 SqlCmd.Parameters.Add("@name", SqlDbType.NVarChar).Value = Name1
                 SqlCmd.Parameters.Add("@value", SqlDbType.NVarChar).Value = value1
-                tel = SqlCmd.ExecuteScalar
+                tel = SqlCmd.ExecuteNonQuery
             End If
             If tel IsNot Nothing Then
                 SqlCmd = New SqlCeCommand("update Config set [Value]=@value WHERE [Name] = @name", ConSetting)
@@ -460,6 +463,7 @@ Module ModuleMain
             Dim Sconc As New System.Data.SqlClient.SqlConnection(ip)
             Try
                 Sconc.Open()
+                Sconc.Close()
                 Return Sconc.ConnectionString
             Catch ex As Exception
                 Return "F"
@@ -497,7 +501,7 @@ Module ModuleMain
                 End If
             End If
         End If
-        dbname = ";Initial Catalog=" & dbname & ";Persist Security Info=True;User ID=sa;Password=YOUR_PASSWORD;Connect Timeout=" & ConnectTimeout
+        dbname = ";Initial Catalog=" & dbname & ";Persist Security Info=True;User ID=" & SqlUser & ";Password=" & SqlPassword & ";Connect Timeout=" & ConnectTimeout
 
         If colipaptic Then
             Dim myStream As System.IO.Stream
@@ -522,6 +526,7 @@ Module ModuleMain
         Application.DoEvents()
         Try
             CM.Open()
+            CM.Close()
             Return CM.ConnectionString
         Catch exp As Exception
             Return "F"

@@ -33,12 +33,12 @@ Public Class ProductAdd
                     ' Single quotes are doubled so the typed text stays inside each N'' literal.
                     queryString = "INSERT INTO Products (PID, BarCode,UserCode, ProductName,PricePurchase,UnitPrice,UnitsInStock) VALUES (" & PID & ",N'" & 条码TextBox.Text.Replace("'", "''") & "',N'" & 编号TextBox.Text.Replace("'", "''") & "',N'" & 商品TextBox.Text.Replace("'", "''") & "'," & SqlNumber(进价TextBox.Text) & "," & SqlNumber(售价TextBox.Text) & "," & SqlNumber(库存TextBox.Text) & ")"
                     Dim i As Integer = 0
-                    ' At most five attempts are made. After that the code carries on to
-                    ' ProductsModify whatever the result.
+                    ' At most five attempts are made. The fifth failure ends the save in the catch
+                    ' below, before ProductsModify is written.
                     While SQL_quiryLocal(queryString, False) = "false"
                         i += 1
                         If i = 5 Then
-                            Exit While
+                            Throw New Exception("保存商品失败")
                         End If
                     End While
                     ' TYPE 1 marks the row as new. The edit path writes TYPE 2.
@@ -100,10 +100,11 @@ Public Class ProductAdd
             Try
                 Dim queryString = "UPDATE  Products SET BarCode = N'" & 条码TextBox.Text.Replace("'", "''") & "', UserCode = N'" & 编号TextBox.Text.Replace("'", "''") & "', ProductName = N'" & 商品TextBox.Text.Replace("'", "''") & "', PricePurchase =" & SqlNumber(进价TextBox.Text) & ", UnitPrice =" & SqlNumber(售价TextBox.Text) & ", UnitsInStock =" & SqlNumber(库存TextBox.Text) & " Where PID=" & editid
                 Dim i As Integer = 0
+                ' The fifth failure ends the edit in the catch below, with the form still open.
                 While SQL_quiryLocal(queryString, False) = "false"
                     i += 1
                     If i = 5 Then
-                        Exit While
+                        Throw New Exception("保存商品失败")
                     End If
                 End While
                 ' Deleting first leaves exactly one ProductsModify row per PID.

@@ -25,15 +25,15 @@ Public Class Form1
     Shared Sub Main()
         Application.Run(Form1)
     End Sub
-    '下载函数
+    '下载函数: 先写到 Filename.new,全部下载完才替换 Filename
     Shared Sub DownFile(ByVal URL As String, ByVal Filename As String, ByVal Prog As ProgressBar, ByVal Txt As StatusBar)
         Prog.Visible = True
         Dim Myrq As HttpWebRequest = HttpWebRequest.Create(URL)
         Dim MyrqRead As HttpWebResponse = Myrq.GetResponse()
         Dim osize As Long = MyrqRead.ContentLength
-        Prog.Maximum = osize
+        If osize >= 0 Then Prog.Maximum = osize
         Dim st As Stream = MyrqRead.GetResponseStream()
-        Dim so As Stream = New FileStream(Filename, FileMode.Create)
+        Dim so As Stream = New FileStream(Filename & ".new", FileMode.Create)
         Dim hasRead As Long = 0
         Dim by(1024) As Byte
         Dim getByte As Integer = st.Read(by, 0, by.Length)
@@ -41,7 +41,7 @@ Public Class Form1
             hasRead = getByte + hasRead
             Application.DoEvents()
             so.Write(by, 0, getByte)
-            Prog.Value = hasRead
+            If osize >= 0 Then Prog.Value = hasRead
             getByte = st.Read(by, 0, by.Length)
             Application.DoEvents()
             Txt.Text = "下载更新 " & CStr(CInt(hasRead / 1024 / 102.4) / 10).ToString.PadLeft(3) & "/" & CStr(CInt(osize / 1024 / 102.4) / 10).ToString.PadLeft(3) & "MB"
@@ -50,6 +50,9 @@ Public Class Form1
         Txt.Text = "完成更新 " & CStr(CInt(osize / 1024 / 102.4) / 10).ToString.PadLeft(3) & "MB"
         so.Close()
         st.Close()
+        If osize >= 0 And hasRead <> osize Then Throw New IOException("下载不完整")
+        File.Copy(Filename & ".new", Filename, True)
+        File.Delete(Filename & ".new")
     End Sub
 
     Private Sub Form1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click
@@ -72,7 +75,13 @@ Public Class Form1
         Catch ex As Exception
         End Try
         Application.DoEvents()
-        DownFile("http://updates.example/cusfile/iCart2013.exe", AppPath & "\iCart2013.exe", Me.ProgressBarLoadProducts, Me.StatusBar1)
+        Try
+            DownFile("http://updates.example/cusfile/iCart2013.exe", AppPath & "\iCart2013.exe", Me.ProgressBarLoadProducts, Me.StatusBar1)
+        Catch ex As Exception
+            '下载失败: 程序保持原样,不显示 END
+            Me.StatusBar1.Text = ex.Message
+            Exit Sub
+        End Try
         Me.Text = "END"
         Timer1.Enabled = True
     End Sub

@@ -37,6 +37,8 @@ Namespace System.Data.SqlServerCe
     End Enum
 
     Public Class SqlCeEngine
+        Implements IDisposable
+
         Private ReadOnly connectionString As String
 
         Public Sub New(ByVal connectionString As String)
@@ -49,6 +51,10 @@ Namespace System.Data.SqlServerCe
             Using con As New SqliteConnection("Data Source=" & path)
                 con.Open()
             End Using
+        End Sub
+
+        ''' <summary>Holds nothing open between calls, so there is nothing to release.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 

@@ -140,7 +140,7 @@ Public Class FinderTests
                                          tapped = True
                                          Return False
                                      End If
-                                     shown.Add(String.Join(" ", d.条码Label1.Text, d.编号Label1.Text, d.商品Label1.Text, d.售价Label1.Text, d.库存Label1.Text, d.PictureBox1.Visible))
+                                     shown.Add(String.Join(" ", d.条码Label1.Text, d.编号Label1.Text, d.商品Label1.Text, d.售价Label1.Text, d.库存Label1.Text, d.PictureBox1.Visible, d.PictureBox1.Image Is Nothing))
                                      d.MenuItem1.PerformClick()
                                      Return True
                                  End Function)
@@ -148,10 +148,10 @@ Public Class FinderTests
             f.DataGridProducts.CurrentRowIndex = 1
             f.MenuItem2.PerformClick()
             Assert.Equal("None True {Width=6, Height=4}", viewer)
-            Assert.Equal("6901002 A02 Black Tea 3 20 True", shown.Last())
+            Assert.Equal("6901002 A02 Black Tea 3 20 True False", shown.Last())
             Find("690100")
             f.MenuItem2.PerformClick()
-            Assert.Equal("690100 C1 Salt 1 5 False", shown.Last())
+            Assert.Equal("690100 C1 Salt 1 5 False True", shown.Last())
         End Using
     End Sub
 

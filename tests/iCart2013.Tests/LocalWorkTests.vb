@@ -356,13 +356,13 @@ Public Class LocalWorkTests
     End Sub
 
     <Fact>
-    Public Sub Cart_ClearsAllLines()
+    Public Sub Cart_ClearsTheLinesOfTheChosenOrder()
         TwoOrders()
         Dim cart As FormCart = Shown(Of FormCart)()
         Using answer As New DialogAnswerer("Yes")
             cart.MenuItem6.PerformClick()
         End Using
-        Assert.Empty(Lines())
+        Assert.Equal({"1 1 2"}, Lines())
         Assert.Equal("0.00", cart.LabelTotal.Text)
     End Sub
 

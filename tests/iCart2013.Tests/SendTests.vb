@@ -194,6 +194,24 @@ Public Class SendTests
     End Sub
 
     <Fact>
+    Public Sub Send_CancellingTheEmployeeOrTheCustomerSendsNothing()
+        Dim cart As FormCart = OpenCart()
+        For Each type As MenuItem In {cart.MenuItemOrder, cart.MenuItemPucharse, cart.MenuItemPanhuo}
+            type.PerformClick()
+            Using Answer(Sub(f) f.MenuItem2.PerformClick(), Sub(c) c.MenuItem1.PerformClick(), "OK", "No")
+                cart.ButtonSent.PerformClick()
+            End Using
+        Next
+        cart.MenuItemOrder.PerformClick()
+        Using Answer(AddressOf Ok, Sub(c) c.MenuItem2.PerformClick(), "OK", "No")
+            cart.ButtonSent.PerformClick()
+        End Using
+        Assert.Equal({"0 0"}, ServerRows("SELECT (SELECT count(*) FROM Orders), (SELECT count(*) FROM Purchase)"))
+        Assert.Equal(Enumerable.Repeat("清空购物车吗?", 4), messages)
+        Assert.Equal("3", LocalLines())
+    End Sub
+
+    <Fact>
     Public Sub CustomerSearch_ListsAllWithoutTextElsePartOfNameOrPhoneAndATapFillsTheFields()
         Dim counts As New List(Of Integer)
         Dim picked As String = Nothing

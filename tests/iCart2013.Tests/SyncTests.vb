@@ -188,11 +188,31 @@ Public Class SyncTests
         Return screen
     End Function
 
-    <Fact>
-    Public Sub Download_BringsProductsAndImagesThenGoesToOrderScreen()
+    ''' <summary>Runs the step with the culture of the program's threads set to the given one (es-ES writes 2,5).</summary>
+    Private Shared Sub InCulture(ByVal name As String, ByVal steps As Action)
+        Dim old As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo(name)
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
+        Try
+            steps()
+        Finally
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
+            Threading.Thread.CurrentThread.CurrentCulture = old
+        End Try
+    End Sub
+
+    <Theory>
+    <InlineData("en-US")>
+    <InlineData("es-ES")>
+    Public Sub Download_BringsProductsAndImagesThenGoesToOrderScreen(ByVal culture As String)
         Connect()
-        form.ButtonUpdateRecord.PerformClick()
-        Assert.Equal("FormOrderPIC", FinishDownload())
+        InCulture(culture, Sub()
+                               form.ButtonUpdateRecord.PerformClick()
+                               ' Nothing may replace the grid's rows while the worker reads them.
+                               Assert.False(form.TabControl1.Enabled)
+                               Assert.Equal("FormOrderPIC", FinishDownload())
+                           End Sub)
+        Assert.True(form.TabControl1.Enabled)
         Assert.Equal("3", Local("SELECT count(*) FROM Products"))
         Assert.Equal("1 6901001 A01 绿茶 Green Tea 1.5 2.5 10", Local("SELECT PID || ' ' || BarCode || ' ' || UserCode || ' ' || ProductName || ' ' || PricePurchase || ' ' || UnitPrice || ' ' || UnitsInStock FROM Products WHERE PID = 1"))
         Assert.Equal(Picture, New SqlCeCommand("SELECT Image FROM Products WHERE UserCode = 'B02'", ConLocal).ExecuteScalar())
@@ -234,6 +254,22 @@ Public Class SyncTests
         Assert.Equal({"绿茶 Green Tea", "红茶 Black Tea", "绿茶 Green Tea"}, seen)
         form.MenuItem6.PerformClick()
         Assert.Equal(3, DirectCast(form.DataGridViewSQLResult.DataSource, DataTable).Rows.Count)
+        ' Past either end the details stay on the first or the last row; a row without a picture shows none.
+        seen.Clear()
+        Using Answer({}, Function(f)
+                             Dim d As FormProductDetalis = DirectCast(f, FormProductDetalis)
+                             Try
+                                 d.ButtonPre.PerformClick() : d.ButtonNext.PerformClick() : seen.Add(d.LabelP1.Text)
+                                 d.ButtonNext.PerformClick() : seen.Add(d.LabelP1.Text & " " & (d.PictureBoxRemote.Image Is Nothing))
+                                 d.ButtonNext.PerformClick() : d.ButtonPre.PerformClick() : seen.Add(d.LabelP1.Text)
+                             Finally
+                                 f.Close()
+                             End Try
+                             Return True
+                         End Function)
+            Raise(form, "DataGridViewSQLResult_DoubleClick")
+        End Using
+        Assert.Equal({"红茶 Black Tea", "大米 Rice True", "红茶 Black Tea"}, seen)
     End Sub
 
     <Fact>
@@ -264,13 +300,15 @@ Public Class SyncTests
         Return Remote("SELECT ProductName + ' ' + CAST(UnitPrice AS nvarchar) FROM Products WHERE ProductID = " & id)
     End Function
 
-    <Fact>
-    Public Sub Upload_SendsNewAndChangedProductsAndLogsIt()
+    <Theory>
+    <InlineData("en-US")>
+    <InlineData("es-ES")>
+    Public Sub Upload_SendsNewAndChangedProductsAndLogsIt(ByVal culture As String)
         ChangeLocally("1.5")
         form.TabControl1.SelectedIndex = 3
         Assert.Equal("新建商品 2 笔,修改商品 1 笔", form.TextBoxAddModi.Text)
         Using Reply("OK")
-            form.ButtonSentDates.PerformClick()
+            InCulture(culture, AddressOf form.ButtonSentDates.PerformClick)
             Assert.Equal("完成", said.Single())
         End Using
         Assert.Equal({"Green Tea 2 2.75", "Salt 1", "Sugar 1.5"}, {ServerProduct(1), ServerProduct(4), ServerProduct(5)})
@@ -313,6 +351,7 @@ Public Class SyncTests
     <Fact>
     Public Sub Settings_SavedAndReadBackByTheNextStart()
         CusConnectionString2Txt = "连接二"
+        Assert.Equal("ok", SetSettings("CusConnectionString2Txt", "连接二"))
         form.TabControl1.SelectedIndex = 2
         Assert.Equal(dir, form.Set_TextBoxAppPath.Text)
         form.Set_DefaultOrderTypeComboBox1.SelectedIndex = 2
@@ -351,7 +390,7 @@ Public Class SyncTests
             form.Button1.PerformClick()
         End Using
         Assert.Equal("连接成功", said.Last())
-        Assert.Equal({chosen, chosen, chosen}, {form.Set_TextBoxAppPath.Text, DBPath, GetSettings("DBPath")})
+        Assert.Equal({dir, chosen, chosen}, {form.Set_TextBoxAppPath.Text, DBPath, GetSettings("DBPath")})
     End Sub
 
     <Fact>

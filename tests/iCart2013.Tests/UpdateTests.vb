@@ -36,6 +36,24 @@ Public Class UpdateTests
         Return bytes
     End Function
 
+    ''' <summary>Stands as the proxy for the next request alone: answers it with the head and the body given, then closes.</summary>
+    Private Shared Sub AnswerOnce(ByVal head As String, ByVal body As Byte())
+        Dim listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & CType(listener.LocalEndpoint, IPEndPoint).Port)
+        Threading.ThreadPool.QueueUserWorkItem(Sub()
+                                                   Using client As Sockets.TcpClient = listener.AcceptTcpClient(), stream As Sockets.NetworkStream = client.GetStream()
+                                                       Dim reader As New StreamReader(stream)
+                                                       Do While reader.ReadLine() <> ""
+                                                       Loop
+                                                       Dim bytes As Byte() = Text.Encoding.ASCII.GetBytes(head & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                                                       stream.Write(bytes, 0, bytes.Length)
+                                                       stream.Write(body, 0, body.Length)
+                                                   End Using
+                                                   listener.Stop()
+                                               End Sub)
+    End Sub
+
     <Fact>
     Public Sub IUpdate_DownFile_WritesThePublishedProgramWithProgress()
         Dim published As Byte() = Publish("updates.example/cusfile/iCart2013.exe", 300000)
@@ -46,6 +64,13 @@ Public Class UpdateTests
             Assert.Equal(300000, bar.Maximum)
             Assert.Equal(300000, bar.Value)
             Assert.Equal("完成更新 0.3MB", status.Text)
+            ' A download that breaks off leaves the program as it was.
+            AnswerOnce("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 300000", New Byte(999) {})
+            Try
+                iUpdate.Form1.DownFile("http://updates.example/cusfile/iCart2013.exe", target, bar, status)
+            Catch ex As Exception
+            End Try
+            Assert.Equal(published, IO.File.ReadAllBytes(target))
         End Using
     End Sub
 
@@ -58,6 +83,11 @@ Public Class UpdateTests
             Assert.Equal(published, IO.File.ReadAllBytes(target))
             Assert.Equal(160000, bar.Value)
             Assert.Equal("下载更新 0.2/0.2MB", status.Text)
+            ' A server that gives no length is read to its end.
+            Dim other As Byte() = published.Reverse().ToArray()
+            AnswerOnce("HTTP/1.0 200 OK", other)
+            FormSync.DownFile("http://pos-updates.example/pos/download/pos/tienda_lite.exe", target, bar, status)
+            Assert.Equal(other, IO.File.ReadAllBytes(target))
         End Using
     End Sub
 
