@@ -41,7 +41,9 @@ Public Class FormProductDetalis
 
         End Try
 
-        ' Column 7 holds the photo as image bytes; a row without one shows no photo.
+        ' Column 7 holds the photo as image bytes; a row without one shows no photo. The photo
+        ' shown before is released first.
+        If PictureBoxRemote.Image IsNot Nothing Then PictureBoxRemote.Image.Dispose()
         If Me.DataGridViewSQLResult.Item(dp, 7) IsNot DBNull.Value Then
 
             theArray = DataGridViewSQLResult.Item(dp, 7)

@@ -107,12 +107,12 @@ Partial Public Class FormSync
     End Sub
 
     Private Sub tablename(ByVal ip As String, Optional ByVal showdrow As Boolean = True)
+        Dim conkey_list As SqlConnection = Nothing
         Try
 
             Cursor.Current = Cursors.WaitCursor
             Dim sqlkey_list As SqlCommand = Nothing
             Dim reskey_list As SqlDataReader
-            Dim conkey_list As SqlConnection
             conkey_list = New SqlConnection(CusConnStr)
             ' The database name is bracket-quoted with "]" doubled, so a name containing "]" stays
             ' one identifier. XType 'U' limits the list to user tables.
@@ -127,6 +127,7 @@ Partial Public Class FormSync
             reskey_list.Close()
             conkey_list.Close()
         Catch ex As Exception
+            If conkey_list IsNot Nothing Then conkey_list.Close()
             MsgBox(ex.Message)
         End Try
         Cursor.Current = Cursors.Default
@@ -137,10 +138,10 @@ Partial Public Class FormSync
         Cursor.Current = Cursors.WaitCursor
 
 
+        Dim conkey_list As SqlConnection = Nothing
         Try
             Dim sqlkey_list As SqlCommand = Nothing
             Dim reskey_list As SqlDataReader
-            Dim conkey_list As SqlConnection
             conkey_list = New SqlConnection(CusConnStr)
             sqlkey_list = New SqlCommand("sp_Databases", conkey_list)
             sqlkey_list.CommandType = CommandType.StoredProcedure
@@ -165,6 +166,7 @@ Partial Public Class FormSync
             reskey_list.Close()
             conkey_list.Close()
         Catch ex As Exception
+            If conkey_list IsNot Nothing Then conkey_list.Close()
             MsgBox(ex.Message)
         End Try
         Cursor.Current = Cursors.Default

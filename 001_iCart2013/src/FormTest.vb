@@ -14,6 +14,10 @@ Public Class FormTest
     Dim ProgressBarLocation As Integer
     Dim sw As Stopwatch
     Private AddNumber As Integer = 100000
+    ''' <summary>
+    ''' The result set of the last exact search, released when the next one replaces it.
+    ''' </summary>
+    Dim RSFind As SqlCeResultSet
 
     Private Sub find111()
         sw = Stopwatch.StartNew
@@ -63,6 +67,8 @@ Public Class FormTest
                 cmd.SetRange(DbRangeOptions.Match, New Object() {TextBoxFind.Text}, Nothing)
             End If
             Dim RS As SqlCeResultSet = cmd.ExecuteResultSet(ResultSetOptions.Scrollable)
+            If RSFind IsNot Nothing Then RSFind.Dispose()
+            RSFind = RS
             DataGridProducts.DataSource = RS.ResultSetView
             ' This branch and the remote one set rowCount here; the status line below reads it.
             rowCount = RS.ResultSetView.Count
@@ -247,6 +253,8 @@ Public Class FormTest
             RS.Insert(myRecord, DbInsertOptions.PositionOnInsertedRow)
 
         Next
+        RS.Dispose()
+        cmd.Dispose()
         ' The last value, which the timer takes as the end, is set once every row is in.
         Me.ProgressBarLocation = Me.AddNumber / 100
         Cursor.Current = Cursors.Default

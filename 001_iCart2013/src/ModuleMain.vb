@@ -168,7 +168,9 @@ Module ModuleMain
             End If
             For Each sql1 As String In Sql_str.Split(";")
                 If sql1.Length > 0 Then
+                    Dim ComDone As SqlCeCommand = ComLocal
                     ComLocal = New SqlCeCommand(ComLocal.CommandText, ConLocal)
+                    ComDone.Dispose()
                     ComLocal.CommandText = sql1
                     ComLocal.ExecuteNonQuery()
                 End If
@@ -308,6 +310,7 @@ Module ModuleMain
             End If
 
             ComRemote = New SqlCommand(sqlstr, ConRemote)
+            If loadbigdatas Then ComRemote.CommandTimeout = DownloadTimeout
             Dim Da As New SqlDataAdapter
             ComRemote.CommandType = CommandType.Text
             Da.SelectCommand = ComRemote
