@@ -71,9 +71,6 @@ Module ModuleMain
                     ConPublic = New System.Data.SqlClient.SqlConnection(CusConnStr)
                     ConPublic.Open()
                 End If
-                Dim tel, pwd, uname, my_sql As String
-                uname = ""
-                pwd = ""
                 With SqlCmd
                     .Connection = ConPublic
                     .CommandTimeout = 600000
@@ -130,9 +127,6 @@ Module ModuleMain
                     ConPublic.Open()
                 End If
                 Dim SqlCmd As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand
-                Dim tel, pwd, uname, my_sql As String
-                uname = ""
-                pwd = ""
                 With SqlCmd
                     .Connection = ConPublic
                     .CommandTimeout = 600000
@@ -168,9 +162,6 @@ Module ModuleMain
             End If
             For Each sql1 As String In Sql_str.Split(";")
                 If sql1.Length > 0 Then
-                    Dim ComDone As SqlCeCommand = ComLocal
-                    ComLocal = New SqlCeCommand(ComLocal.CommandText, ConLocal)
-                    ComDone.Dispose()
                     ComLocal.CommandText = sql1
                     ComLocal.ExecuteNonQuery()
                 End If
@@ -191,7 +182,6 @@ Module ModuleMain
                 ConLocal.Open()
             End If
             ComLocal.CommandText = Sql_str
-            ComLocal = New SqlCeCommand(ComLocal.CommandText, ConLocal)
             Dim result_str As Object = ""
             If no_msg Then
                 Try
@@ -246,9 +236,7 @@ Module ModuleMain
             End If
         End If
 
-        Dim sqlcmquy As New StringBuilder
-        sqlcmquy.Append(sqlstr)
-        Dim ComLocal1 As New SqlCeCommand(sqlcmquy.ToString, ConLocal)
+        Dim ComLocal1 As New SqlCeCommand(sqlstr, ConLocal)
         ComLocal1.IndexName = "Barcode1"
         Dim rs1 = ComLocal1.ExecuteResultSet(ResultSetOptions.Updatable)
         rowCount = rs1.ResultSetView.Count
@@ -266,7 +254,6 @@ Module ModuleMain
                 ConLocal.Open()
             End If
             ComLocal.CommandText = "UPDATE   Products  SET Image =  @bytes  WHERE UserCode = @usercode "
-            ComLocal = New SqlCeCommand(ComLocal.CommandText, ConLocal)
             ComLocal.Parameters.Add("@bytes", SqlDbType.Image).Value = Bytes
             ComLocal.Parameters.Add("@usercode", SqlDbType.NVarChar).Value = UserCode
             ComLocal.ExecuteNonQuery()
@@ -365,24 +352,24 @@ Module ModuleMain
                 Exit Sub
             End If
             If ConPublic Is Nothing Then
-                Dim ttrcct As String
-                ttrcct = sql(CusConnectionString1, True)
+                Dim strConnection As String
+                strConnection = sql(CusConnectionString1, True)
 
-                If ttrcct = "F" Then
+                If strConnection = "F" Then
                 Else
-                    CusConnStr = ttrcct
+                    CusConnStr = strConnection
                 End If
                 ConPublic = New System.Data.SqlClient.SqlConnection(CusConnStr)
                 ConPublic.Open()
                 RemoteOnline = 1
             Else
                 If ConPublic.State = ConnectionState.Closed Then
-                    Dim ttrcct As String
-                    ttrcct = sql(CusConnectionString1, True)
+                    Dim strConnection As String
+                    strConnection = sql(CusConnectionString1, True)
 
-                    If ttrcct = "F" Then
+                    If strConnection = "F" Then
                     Else
-                        CusConnStr = ttrcct
+                        CusConnStr = strConnection
                     End If
                     ConPublic = New System.Data.SqlClient.SqlConnection(CusConnStr)
                     ConPublic.Open()
@@ -425,8 +412,7 @@ Module ModuleMain
         End If
         Dim SqlCmd As New SqlCeCommand("select Value from Config where Name=@name", ConSetting)
         SqlCmd.Parameters.Add("@name", SqlDbType.NVarChar).Value = Name
-        Dim tel = SqlCmd.ExecuteScalar
-        Return tel
+        Return SqlCmd.ExecuteScalar
 
     End Function
     Public Function SetSettings(ByVal Name1 As String, ByVal value1 As String) As String
@@ -439,18 +425,18 @@ Module ModuleMain
             End If
             Dim SqlCmd As New SqlCeCommand("select ID from Config where Name=@name", ConSetting)
             SqlCmd.Parameters.Add("@name", SqlDbType.NVarChar).Value = Name1
-            Dim tel As String = SqlCmd.ExecuteScalar
-            If tel Is Nothing Then
+            Dim id As String = SqlCmd.ExecuteScalar
+            If id Is Nothing Then
                 SqlCmd = New SqlCeCommand("INSERT INTO Config ([Name],[Value]) VALUES (@name,@value)", ConSetting)
                 SqlCmd.Parameters.Add("@name", SqlDbType.NVarChar).Value = Name1
                 SqlCmd.Parameters.Add("@value", SqlDbType.NVarChar).Value = value1
-                tel = SqlCmd.ExecuteNonQuery
+                id = SqlCmd.ExecuteNonQuery
             End If
-            If tel IsNot Nothing Then
+            If id IsNot Nothing Then
                 SqlCmd = New SqlCeCommand("update Config set [Value]=@value WHERE [Name] = @name", ConSetting)
                 SqlCmd.Parameters.Add("@value", SqlDbType.NVarChar).Value = value1
                 SqlCmd.Parameters.Add("@name", SqlDbType.NVarChar).Value = Name1
-                tel = SqlCmd.ExecuteNonQuery
+                id = SqlCmd.ExecuteNonQuery
                 Return "ok"
             End If
             Return "F"
@@ -472,14 +458,14 @@ Module ModuleMain
                 Return "F"
             End Try
         End If
-        Dim colipaptic As Boolean
-        colipaptic = False
+        Dim isDdns As Boolean
+        isDdns = False
         If ip.IndexOf("ddns:") = 0 Then
             ip = ip.Replace("ddns:", "")
-            colipaptic = True
+            isDdns = True
         ElseIf ip.IndexOf("DDNS:") = 0 Then
             ip = ip.Replace("DDNS:", "")
-            colipaptic = True
+            isDdns = True
         End If
         Dim CM As New System.Data.SqlClient.SqlConnection()
         Dim port As String = "1433"
@@ -506,7 +492,7 @@ Module ModuleMain
         End If
         dbname = ";Initial Catalog=" & dbname & ";Persist Security Info=True;User ID=" & SqlUser & ";Password=" & SqlPassword & ";Connect Timeout=" & ConnectTimeout
 
-        If colipaptic Then
+        If isDdns Then
             Dim myStream As System.IO.Stream
             Dim url As String = "http://dvr.example/sql/?user=" & ip
             Dim myRequest As System.Net.HttpWebRequest = DirectCast(System.Net.WebRequest.Create(url), Net.HttpWebRequest)
