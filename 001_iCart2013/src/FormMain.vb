@@ -163,7 +163,7 @@ Public Class FormMain
     ''' </summary>
     Private Sub loadPLocal()
         Try
-            Dim val As [String] = ""
+            Dim val As String = ""
             val = GetSettings("CusConnectionString")
             If val IsNot Nothing Then
                 CusConnectionString1 = val
@@ -294,16 +294,16 @@ Public Class FormMain
     End Sub
 
     Private Sub FormMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        If e.KeyCode = Keys.up Then
+        If e.KeyCode = Keys.Up Then
 
         End If
-        If e.KeyCode = Keys.down Then
+        If e.KeyCode = Keys.Down Then
 
         End If
-        If e.KeyCode = Keys.left Then
+        If e.KeyCode = Keys.Left Then
 
         End If
-        If e.KeyCode = Keys.right Then
+        If e.KeyCode = Keys.Right Then
 
         End If
         If e.KeyCode = Keys.Enter Then

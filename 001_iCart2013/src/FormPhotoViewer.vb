@@ -14,8 +14,6 @@ Public Class FormPhotoViewer
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        Dim assem As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
-
         ' backGroundImage must be set before painting; the whole bitmap is stretched over the
         ' client area.
         e.Graphics.DrawImage(backGroundImage, Me.ClientRectangle, _

@@ -71,8 +71,7 @@ Public Class ProductAdd
                     Catch ex As Exception
                     End Try
 
-                    ' Style 4 shows Yes and No buttons.
-                    Dim intYesNo As MsgBoxResult = MsgBox("继续新添商品按[是],返回按[否]", 4, "询问")
+                    Dim intYesNo As MsgBoxResult = MsgBox("继续新添商品按[是],返回按[否]", MsgBoxStyle.YesNo, "询问")
 
                     If intYesNo = MsgBoxResult.No Then
                         Close()
@@ -90,7 +89,7 @@ Public Class ProductAdd
                     ' This keeps the add path out of the update code below.
                     Exit Sub
                 Catch ex As Exception
-                    MsgBox(ex.Message, 48, "添加商品出错")
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation, "添加商品出错")
                 Exit Sub
                 End Try
             End If
@@ -144,7 +143,7 @@ next1:
                 editid = 0
                 Close()
             Catch ex As Exception
-                MsgBox(ex.Message, 48, "编辑商品出错")
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "编辑商品出错")
 
             End Try
 
@@ -207,7 +206,7 @@ next1:
     Private Sub 库存TextBox_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles 库存TextBox.KeyUp
         If e.KeyCode = Keys.Enter Then
             If Not IsNumeric(库存TextBox.Text) Then 库存TextBox.Text = 0
-            Dim intYesNo As MsgBoxResult = MsgBox("是否结束编辑，保存数据?", 4, "询问")
+            Dim intYesNo As MsgBoxResult = MsgBox("是否结束编辑，保存数据?", MsgBoxStyle.YesNo, "询问")
             If intYesNo = MsgBoxResult.Yes Then
                 save()
             End If
