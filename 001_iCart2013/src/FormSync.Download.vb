@@ -28,30 +28,30 @@ Partial Public Class FormSync
         strConnection = sql(ComboBoxServerName.Text, False, ComboBoxDBname.Text)
         ' The value "F" from sql means the connection failed, and nothing below runs.
         If strConnection <> "F" Then
-            Dim ServerNamex As String = ComboBoxServerName.Text
-            Dim prot As String = "1433"
-            Dim DBname23 As String = "ds_shop"
+            Dim serverHost As String = ComboBoxServerName.Text
+            Dim port As String = My_Settings_RemotePort
+            Dim databaseName As String = "ds_shop"
 
-            If ServerNamex.IndexOf(",") > 0 Then
-                prot = ServerNamex.Substring(ServerNamex.IndexOf(",") + 1, ServerNamex.Length - ServerNamex.IndexOf(",") - 1)
-                If prot.IndexOf(",") > 0 Then
-                    DBname23 = prot.Substring(prot.IndexOf(",") + 1, prot.Length - prot.IndexOf(",") - 1)
-                    prot = prot.Substring(0, prot.IndexOf(","))
+            If serverHost.IndexOf(",") > 0 Then
+                port = serverHost.Substring(serverHost.IndexOf(",") + 1, serverHost.Length - serverHost.IndexOf(",") - 1)
+                If port.IndexOf(",") > 0 Then
+                    databaseName = port.Substring(port.IndexOf(",") + 1, port.Length - port.IndexOf(",") - 1)
+                    port = port.Substring(0, port.IndexOf(","))
                 End If
-                ServerNamex = ServerNamex.Substring(0, ServerNamex.IndexOf(","))
+                serverHost = serverHost.Substring(0, serverHost.IndexOf(","))
             End If
 
             ' A database picked in the combo box overrides the one parsed from the text, except
             ' the default ds_shop, which keeps any name given in the text.
             If ComboBoxDBname.Text.Length > 0 Then
                 If ComboBoxDBname.Text <> "ds_shop" Then
-                    DBname23 = ComboBoxDBname.Text
+                    databaseName = ComboBoxDBname.Text
                 End If
             End If
 
             ' Rewrites the box in the full three-part form, so the setting saved below always has
             ' server, port and database.
-            ComboBoxServerName.Text = ServerNamex & "," & prot & "," & DBname23
+            ComboBoxServerName.Text = serverHost & "," & port & "," & databaseName
 
             ' tablename and dbname open their own connections from CusConnStr, so it must be set
             ' before they are called.
@@ -184,7 +184,7 @@ Partial Public Class FormSync
     End Sub
 
     Private Sub sql_tb(ByVal dbname As String, ByVal sqlstr As String)
-        Dim t As String
+        Dim t As Long
 
 
         ' Ticks count 100 ns units, so dividing the difference by 10,000,000 gives seconds. For
@@ -450,7 +450,7 @@ Partial Public Class FormSync
 
             Dim getImage As Boolean = False
             Dim ProductCount As Integer
-            ProductCount = CInt(AddNumber)
+            ProductCount = AddNumber
             Dim cmdIn As String = ""
             Dim AddNumberTemp As Integer = 0
 

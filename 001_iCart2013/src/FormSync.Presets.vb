@@ -17,9 +17,9 @@ Partial Public Class FormSync
         ' Progress is counted in bytes, so Maximum is the body length the response reports; -1 when
         ' the response gives none, and then the bar is left as it is.
         If iLength >= 0 Then Prog.Maximum = CInt(iLength)
-        Dim stream3 As System.IO.Stream = response.GetResponseStream()
+        Dim responseStream As System.IO.Stream = response.GetResponseStream()
         ' FileMode.Create replaces any earlier unfinished download.
-        Dim stream2 As System.IO.Stream = New System.IO.FileStream(Filename & ".new", System.IO.FileMode.Create)
+        Dim fileStream As System.IO.Stream = New System.IO.FileStream(Filename & ".new", System.IO.FileMode.Create)
         Dim iStartPos As Long = 0
         '------定义一个1K的缓冲--------
         Dim btArray(1024) As Byte
@@ -27,27 +27,27 @@ Partial Public Class FormSync
         Dim intSize As Integer
         ' btArray(1024) has 1025 elements because VB gives the upper bound, so each Read asks for
         ' up to 1025 bytes.
-        intSize = stream3.Read(btArray, 0, btArray.Length)
+        intSize = responseStream.Read(btArray, 0, btArray.Length)
         While intSize > 0
             iStartPos = intSize + iStartPos
             ' The download runs on the UI thread. DoEvents lets the bar and status text repaint,
             ' and it also lets other event handlers, including repeated clicks, run between reads.
             Application.DoEvents()
             '------写入缓冲到文件-----
-            stream2.Write(btArray, 0, intSize)
+            fileStream.Write(btArray, 0, intSize)
             If iLength >= 0 Then Prog.Value = CInt(iStartPos)
-            intSize = stream3.Read(btArray, 0, btArray.Length)
+            intSize = responseStream.Read(btArray, 0, btArray.Length)
             Application.DoEvents()
             ' Worked example: 1572864 bytes / 1024 / 102.4 = 15 tenths of a MB, and CInt(15) / 10
             ' shows " 1.5". CInt rounds to the nearest tenth with banker's rounding, and
             ' PadLeft(3) keeps short values aligned.
-            Txt.Text = "下载更新 " + (CStr(CInt(iStartPos / 1024 / 102.4) / 10).ToString.PadLeft(3)) + "/" + (CStr(CInt(iLength / 1024 / 102.4) / 10).ToString.PadLeft(3)) + "MB"
+            Txt.Text = "下载更新 " + (CStr(CInt(iStartPos / 1024 / 102.4) / 10).PadLeft(3)) + "/" + (CStr(CInt(iLength / 1024 / 102.4) / 10).PadLeft(3)) + "MB"
         End While
 
         Prog.Visible = False
         '-----显示完成---
-        stream2.Close()
-        stream3.Close()
+        fileStream.Close()
+        responseStream.Close()
         If iLength >= 0 And iStartPos <> iLength Then Throw New System.IO.IOException("下载不完整")
         System.IO.File.Copy(Filename & ".new", Filename, True)
         System.IO.File.Delete(Filename & ".new")
@@ -99,7 +99,7 @@ Partial Public Class FormSync
                     MsgBox("输入不正确", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Text)
                     Return
                 End If
-                Dim PP As String = InputBox("请输入SQL服务器Port", "Port", "1433")
+                Dim PP As String = InputBox("请输入SQL服务器Port", "Port", My_Settings_RemotePort)
                 ' Builds the server text as host,port,ds_shop, for example "myhost,1433,ds_shop".
                 ' The port is not checked, so an empty one gives "myhost,,ds_shop".
                 ComboBoxServerName.Text = SN & "," & PP & ",ds_shop"

@@ -71,7 +71,7 @@ Partial Public Class FormSync
 
     Private Sub find(ByVal sqlFind As String)
 
-        Dim TimerS = CStr(Now.Ticks)
+        Dim TimerS = Now.Ticks
 
 
         Try
@@ -234,8 +234,8 @@ Partial Public Class FormSync
 
     Private Sub Set_ConStr_ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Set_ConStr_ButtonOK1.Click
 
-        Dim Sqlstr As String = CStr(sql(Set_TextBoxConStr1.Text, False, "ds_shop"))
-        If Sqlstr <> "F" Then
+        Dim strConnection As String = CStr(sql(Set_TextBoxConStr1.Text, False, "ds_shop"))
+        If strConnection <> "F" Then
             MsgBox("成功连接.")
         Else
             MsgBox("请检查远端主机是否连线" & vbNewLine & "或者PDA是否有联网.")
@@ -244,8 +244,8 @@ Partial Public Class FormSync
     End Sub
 
     Private Sub Set_ConStr_ButtonOK2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Set_ConStr_ButtonOK2.Click
-        Dim tableInit As String = CStr(sql(Set_TextBoxConStr2.Text, False, "ds_shop"))
-        If tableInit <> "F" Then
+        Dim strConnection As String = CStr(sql(Set_TextBoxConStr2.Text, False, "ds_shop"))
+        If strConnection <> "F" Then
             MsgBox("成功连接.")
         Else
             MsgBox("请检查远端主机是否连线" & vbNewLine & "或者PDA是否有联网.")
@@ -254,8 +254,8 @@ Partial Public Class FormSync
 
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Set_ConStr_ButtonOK3.Click
-        Dim tableInit As String = CStr(sql(Set_TextBoxConStr3.Text, False, "ds_shop"))
-        If tableInit <> "F" Then
+        Dim strConnection As String = CStr(sql(Set_TextBoxConStr3.Text, False, "ds_shop"))
+        If strConnection <> "F" Then
             MsgBox("成功连接.")
         Else
             MsgBox("请检查远端主机是否连线" & vbNewLine & "或者PDA是否有联网.")
@@ -263,8 +263,8 @@ Partial Public Class FormSync
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Set_ConStr_ButtonOK4.Click
-        Dim tableInit As String = CStr(sql(Set_TextBoxConStr4.Text, False, "ds_shop"))
-        If tableInit <> "F" Then
+        Dim strConnection As String = CStr(sql(Set_TextBoxConStr4.Text, False, "ds_shop"))
+        If strConnection <> "F" Then
             MsgBox("成功连接.")
         Else
             MsgBox("请检查远端主机是否连线" & vbNewLine & "或者PDA是否有联网.")
@@ -272,10 +272,10 @@ Partial Public Class FormSync
     End Sub
 
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Set_ButtonConStr1.Click
-        Dim tableInit As String = CStr(sql(Set_TextBoxConStr1.Text, False, "ds_shop"))
+        Dim strConnection As String = CStr(sql(Set_TextBoxConStr1.Text, False, "ds_shop"))
 
-        If tableInit <> "F" Then
-            CusConnStr = tableInit
+        If strConnection <> "F" Then
+            CusConnStr = strConnection
             RemoteOnline = 1
             UpdateProductsInit()
         Else
@@ -285,10 +285,10 @@ Partial Public Class FormSync
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Set_ButtonConStr2.Click
-        Dim tableInit As String = CStr(sql(Set_TextBoxConStr2.Text, False, "ds_shop"))
+        Dim strConnection As String = CStr(sql(Set_TextBoxConStr2.Text, False, "ds_shop"))
 
-        If tableInit <> "F" Then
-            CusConnStr = tableInit
+        If strConnection <> "F" Then
+            CusConnStr = strConnection
             RemoteOnline = 1
             UpdateProductsInit()
         Else
@@ -298,10 +298,10 @@ Partial Public Class FormSync
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Set_ButtonConStr3.Click
-        Dim tableInit As String = CStr(sql(Set_TextBoxConStr3.Text, False, "ds_shop"))
+        Dim strConnection As String = CStr(sql(Set_TextBoxConStr3.Text, False, "ds_shop"))
 
-        If tableInit <> "F" Then
-            CusConnStr = tableInit
+        If strConnection <> "F" Then
+            CusConnStr = strConnection
             RemoteOnline = 1
             UpdateProductsInit()
         Else
@@ -311,9 +311,9 @@ Partial Public Class FormSync
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Set_ButtonConStr4.Click
-        Dim tableInit As String = CStr(sql(Set_TextBoxConStr4.Text, False, "ds_shop"))
-        If tableInit <> "F" Then
-            CusConnStr = tableInit
+        Dim strConnection As String = CStr(sql(Set_TextBoxConStr4.Text, False, "ds_shop"))
+        If strConnection <> "F" Then
+            CusConnStr = strConnection
             RemoteOnline = 1
             UpdateProductsInit()
         Else
@@ -355,8 +355,8 @@ Partial Public Class FormSync
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
-        Dim aa As String = Replace(InputBox("商品名称/条码/号码", "条件"), "'", "''")
-        Dim sql = "SELECT   ProductID, BarCode, UserCode, ProductName, PricePurchase, UnitPrice, UnitPrice2, Discount, QuantityPerUnit2nd, QuantityPerUnit, UnitsInStock, ProductName3, UnitPrice3, UnitPrice4, SupplierID, DtoExipDate, ProductName4, ProductName2, CategoryID FROM Products   WHERE (BarCode LIKE '%" & aa & "%') OR (UserCode LIKE '%" & aa & "%') OR (ProductName LIKE '%" & aa & "%') ORDER BY UserCode"
+        Dim safeFind As String = Replace(InputBox("商品名称/条码/号码", "条件"), "'", "''")
+        Dim sql = "SELECT   ProductID, BarCode, UserCode, ProductName, PricePurchase, UnitPrice, UnitPrice2, Discount, QuantityPerUnit2nd, QuantityPerUnit, UnitsInStock, ProductName3, UnitPrice3, UnitPrice4, SupplierID, DtoExipDate, ProductName4, ProductName2, CategoryID FROM Products   WHERE (BarCode LIKE '%" & safeFind & "%') OR (UserCode LIKE '%" & safeFind & "%') OR (ProductName LIKE '%" & safeFind & "%') ORDER BY UserCode"
         sql_tb(ComboBoxDBname.Text, sql)
     End Sub
 
