@@ -15,17 +15,16 @@ Public Class FormProductDetalis
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         ' 下一个
         nowPos = nowPos + 1
-        showxxx()
+        showProduct()
 
     End Sub
     ''' <summary>
     ''' Shows the grid row at nowPos, kept to the first or last row when a step goes past either end.
     ''' DataGrid.Item takes the row first, then the column.
     ''' </summary>
-    Public Sub showxxx()
+    Public Sub showProduct()
         nowPos = Math.Max(0, Math.Min(nowPos, BindingContext(DataGridViewSQLResult.DataSource).Count - 1))
         Dim dp As Integer = nowPos
-        Dim ttb As Bitmap
         Dim theArray() As Byte
 
         Try
@@ -48,8 +47,7 @@ Public Class FormProductDetalis
 
             theArray = DataGridViewSQLResult.Item(dp, 7)
             Dim ms As New System.IO.MemoryStream(theArray)
-            ttb = New Bitmap(ms)
-            PictureBoxRemote.Image = ttb
+            PictureBoxRemote.Image = New Bitmap(ms)
         Else
             PictureBoxRemote.Image = Nothing
         End If
@@ -74,14 +72,14 @@ Public Class FormProductDetalis
             ' 靠左
 
             nowPos = nowPos - 1
-            showxxx()
+            showProduct()
 
         End If
         If e.KeyCode = Keys.Right Then
 
             ' 靠右
             nowPos = nowPos + 1
-            showxxx()
+            showProduct()
         End If
 
         If e.KeyCode = Keys.Enter Then
@@ -94,12 +92,12 @@ Public Class FormProductDetalis
 
     Private Sub ButtonPre_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPre.Click
         nowPos = nowPos - 1
-        showxxx()
+        showProduct()
 
     End Sub
 
     Private Sub ButtonNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNext.Click
         nowPos = nowPos + 1
-        showxxx()
+        showProduct()
     End Sub
 End Class

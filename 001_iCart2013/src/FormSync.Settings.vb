@@ -60,7 +60,7 @@ Partial Public Class FormSync
     Private Sub DataGridViewSQLResult_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridViewSQLResult.DoubleClick
         FormProductDetalis.DataGridViewSQLResult.DataSource = DataGridViewSQLResult.DataSource
         FormProductDetalis.nowPos = DataGridViewSQLResult.CurrentRowIndex
-        FormProductDetalis.showxxx()
+        FormProductDetalis.showProduct()
         FormProductDetalis.ShowDialog()
     End Sub
 

@@ -5,7 +5,7 @@ Imports System.Data.SqlServerCe
 Public Class FormTest
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFind.Click
-        find111()
+        findProducts()
     End Sub
 
     ''' <summary>
@@ -19,7 +19,7 @@ Public Class FormTest
     ''' </summary>
     Dim RSFind As SqlCeResultSet
 
-    Private Sub find111()
+    Private Sub findProducts()
         sw = Stopwatch.StartNew
         Cursor.Current = Cursors.WaitCursor
         ' The grid is emptied and events are pumped, so the wait cursor and cleared grid show
@@ -53,8 +53,6 @@ Public Class FormTest
             DataGridProducts.DataSource = loadTable(sqltext.Replace("PID", "ProductID"), False)
             rowCount = If(CType(DataGridProducts.DataSource, DataTable)?.Rows.Count, 0)
         ElseIf CheckBox1.Checked Then
-            Dim sqltext2 As New Text.StringBuilder
-            sqltext2.Append(sqltext.Replace("BarCode as 条码, UserCode as 编号, ProductName as 商品,  UnitPrice as 价格, UnitsInStock as 库存", "ProductName"))
             Dim cmd As New SqlCeCommand
             cmd.Connection = ConLocal
             cmd.CommandType = CommandType.TableDirect
@@ -85,7 +83,7 @@ Public Class FormTest
 
     Private Sub TextBoxFind_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBoxFind.KeyDown
         If e.KeyCode = Keys.Enter Then
-            Me.find111()
+            Me.findProducts()
         End If
     End Sub
 
@@ -104,7 +102,7 @@ Public Class FormTest
             ' stock; an empty cell shows as empty text. Any error in this handler means the
             ' details dialog is not shown.
             If Not Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 1) Is Nothing Then
-                Dim j As String
+                Dim j As Integer
                 FormTestDetalles.条码Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 0).ToString
                 FormTestDetalles.编号Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 1).ToString
                 FormTestDetalles.商品Label1.Text = Me.DataGridProducts.Item(Me.DataGridProducts.CurrentRowIndex, 2).ToString
@@ -266,11 +264,9 @@ Public Class FormTest
     End Sub
 
     Private Sub FindAll()
-        Dim sqltext2 As New Text.StringBuilder
-        sqltext2.Append("SELECT * FROM Products")
         Dim sw As Stopwatch = Stopwatch.StartNew
         Cursor.Current = Cursors.WaitCursor
-        Dim scmd As New SqlCeCommand(sqltext2.ToString, ConLocal)
+        Dim scmd As New SqlCeCommand("SELECT * FROM Products", ConLocal)
         Dim RS As SqlCeResultSet = scmd.ExecuteResultSet(ResultSetOptions.Scrollable)
         Me.DataGridProducts.DataSource = RS.ResultSetView
         Dim recordCount As Integer = RS.ResultSetView.Count
