@@ -1,6 +1,6 @@
 Imports System.Threading
 Imports System.Reflection
-Imports System.io
+Imports System.IO
 Imports System.Net
 Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -28,11 +28,11 @@ Public Class Form1
     '下载函数: 先写到 Filename.new,全部下载完才替换 Filename
     Shared Sub DownFile(ByVal URL As String, ByVal Filename As String, ByVal Prog As ProgressBar, ByVal Txt As StatusBar)
         Prog.Visible = True
-        Dim Myrq As HttpWebRequest = HttpWebRequest.Create(URL)
-        Dim MyrqRead As HttpWebResponse = Myrq.GetResponse()
-        Dim osize As Long = MyrqRead.ContentLength
+        Dim request As HttpWebRequest = HttpWebRequest.Create(URL)
+        Dim response As HttpWebResponse = request.GetResponse()
+        Dim osize As Long = response.ContentLength
         If osize >= 0 Then Prog.Maximum = osize
-        Dim st As Stream = MyrqRead.GetResponseStream()
+        Dim st As Stream = response.GetResponseStream()
         Dim so As Stream = New FileStream(Filename & ".new", FileMode.Create)
         Dim hasRead As Long = 0
         Dim by(1024) As Byte
@@ -44,10 +44,10 @@ Public Class Form1
             If osize >= 0 Then Prog.Value = hasRead
             getByte = st.Read(by, 0, by.Length)
             Application.DoEvents()
-            Txt.Text = "下载更新 " & CStr(CInt(hasRead / 1024 / 102.4) / 10).ToString.PadLeft(3) & "/" & CStr(CInt(osize / 1024 / 102.4) / 10).ToString.PadLeft(3) & "MB"
+            Txt.Text = "下载更新 " & CStr(CInt(hasRead / 1024 / 102.4) / 10).PadLeft(3) & "/" & CStr(CInt(osize / 1024 / 102.4) / 10).PadLeft(3) & "MB"
         End While
         Prog.Visible = False
-        Txt.Text = "完成更新 " & CStr(CInt(osize / 1024 / 102.4) / 10).ToString.PadLeft(3) & "MB"
+        Txt.Text = "完成更新 " & CStr(CInt(osize / 1024 / 102.4) / 10).PadLeft(3) & "MB"
         so.Close()
         st.Close()
         If osize >= 0 And hasRead <> osize Then Throw New IOException("下载不完整")
