@@ -107,6 +107,7 @@ Public Class FormOrderPIC
     Private Sub MenuItemAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemAdd.Click
         Dim form As New ProductAdd
         form.ShowDialog()
+        form.Dispose()
         findLocal()
     End Sub
 
@@ -122,6 +123,7 @@ Public Class FormOrderPIC
         form.售价TextBox.Text = DataGridProducts.Item(i, 2).ToString
         form.库存TextBox.Text = DataGridProducts.Item(i, 3).ToString
         form.ShowDialog()
+        form.Dispose()
         findLocal()
     End Sub
 

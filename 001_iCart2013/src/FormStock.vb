@@ -37,6 +37,7 @@ Public Class FormStock
                 Dim form As New ProductAdd
                 form.条码TextBox.Text = TextBoxBarcode.Text
                 form.ShowDialog()
+                form.Dispose()
             End If
             Exit Sub
         End If

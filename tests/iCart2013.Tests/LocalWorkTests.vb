@@ -160,9 +160,11 @@ Public Class LocalWorkTests
     Public Sub OrderPIC_MenuAddsAndEditsProductsWithProductAddAndLogsThem()
         Dim f As FormOrderPIC = Shown(Of FormOrderPIC)()
         Dim seen As New List(Of String)
+        Dim dialogs As New List(Of Form)
         Using Once(Function(d)
                        Dim add As ProductAdd = TryCast(d, ProductAdd)
                        If add Is Nothing Then Return False
+                       dialogs.Add(add)
                        seen.Add(add.editid & " " & add.条码TextBox.Text & " " & add.商品TextBox.Text & " " & add.库存TextBox.Text)
                        If add.editid = 0 Then
                            add.条码TextBox.Text = "6903003"
@@ -180,6 +182,8 @@ Public Class LocalWorkTests
             f.MenuItemEdit.PerformClick()
         End Using
         Assert.Equal({"0   ", "2 6902002 Rice 10"}, seen)
+        ' Each dialog is disposed once closed, not left to the finalizer's thread.
+        Assert.All(dialogs, Sub(d) Assert.True(d.IsDisposed))
         Assert.Equal("Salt", Scalar("SELECT ProductName FROM Products WHERE PID = 3"))
         Assert.Equal("Long Rice", Scalar("SELECT ProductName FROM Products WHERE PID = 2"))
         Assert.Equal("3 1|2 2", Scalar("SELECT group_concat(PID || ' ' || TYPE, '|') FROM ProductsModify"))
@@ -277,8 +281,10 @@ Public Class LocalWorkTests
         Dim f As FormStock = Shown(Of FormStock)()
         f.TextBoxBarcode.Text = "777"
         Dim barcode As String = Nothing
+        Dim add As Form = Nothing
         Using answer As DialogAnswerer = Once(Button("Yes"), Function(d)
                                                                  If TypeOf d IsNot ProductAdd Then Return False
+                                                                 add = d
                                                                  barcode = DirectCast(d, ProductAdd).条码TextBox.Text
                                                                  d.Close()
                                                                  Return True
@@ -287,6 +293,7 @@ Public Class LocalWorkTests
             Assert.Equal("本地没有此商品", f.StatusBar1.Text)
         End Using
         Assert.Equal("777", barcode)
+        Assert.True(add.IsDisposed)
         Assert.Equal("", f.LabelName.Text)
     End Sub
 
