@@ -381,6 +381,8 @@ Public Class SyncTests
         Dim chosen As String = Path.Combine(dir, "other.sdf")
         File.Copy(Path.Combine(dir, "ds_shop.sdf"), chosen)
         form.TabControl1.SelectedIndex = 2
+        ' The dialog opens in the test's folder, not in the one Mono remembers, which may be gone.
+        form.OpenFileDialog1.InitialDirectory = dir
         Using Answer({}, Function(f)
                              Dim name As ComboBox = f.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.Text = "OpenFileDialog1")
                              If name Is Nothing Then Return DialogAnswerer.Click(f, "OK")
